@@ -1,0 +1,51 @@
+Partial Class LevelFrm
+	Inherits System.Windows.Forms.Form
+	
+	Friend WithEvents Timer1 As System.Windows.Forms.Timer
+	Friend WithEvents LabBairi As System.Windows.Forms.Label
+	Public WithEvents TxtRng_1 As System.Windows.Forms.TextBox
+	Public WithEvents TxtRng_2 As System.Windows.Forms.TextBox
+	Public WithEvents TxtRng_3 As System.Windows.Forms.TextBox
+	Public WithEvents TxtRng_4 As System.Windows.Forms.TextBox
+	Public WithEvents TxtRng_5 As System.Windows.Forms.TextBox
+	Public WithEvents TxtRng_6 As System.Windows.Forms.TextBox
+	Public WithEvents ComHstDai1 As System.Windows.Forms.Button
+	Public WithEvents ComHstDai0 As System.Windows.Forms.Button
+	Public WithEvents ComHstGrm As System.Windows.Forms.Button
+	Public WithEvents Shape1 As System.Windows.Forms.Label
+	Public WithEvents Line11 As System.Windows.Forms.Label
+	Friend WithEvents ButtBFcopy As System.Windows.Forms.Button
+	Friend WithEvents CheckBox1 As System.Windows.Forms.CheckBox
+	Friend WithEvents TextBox5R As System.Windows.Forms.TextBox
+	Friend WithEvents TextBox5L As System.Windows.Forms.TextBox
+	Friend WithEvents TextBox3R As System.Windows.Forms.TextBox
+	Friend WithEvents TextBox3L As System.Windows.Forms.TextBox
+	Friend WithEvents TextBox1R As System.Windows.Forms.TextBox
+	Friend WithEvents TextBox1L As System.Windows.Forms.TextBox
+	Friend WithEvents TextBox6R As System.Windows.Forms.TextBox
+	Friend WithEvents TextBox4R As System.Windows.Forms.TextBox
+	Friend WithEvents TextBox4L As System.Windows.Forms.TextBox
+	Friend WithEvents TextBox2R As System.Windows.Forms.TextBox
+	Friend WithEvents TextBox2L As System.Windows.Forms.TextBox
+	Friend WithEvents TextBox6L As System.Windows.Forms.TextBox
+	Friend WithEvents Label6 As System.Windows.Forms.Label
+	Friend WithEvents Label5 As System.Windows.Forms.Label
+	Friend WithEvents Label4 As System.Windows.Forms.Label
+	Friend WithEvents Label3 As System.Windows.Forms.Label
+	Friend WithEvents Label2 As System.Windows.Forms.Label
+	Friend WithEvents Label1 As System.Windows.Forms.Label
+	Friend WithEvents Label12 As System.Windows.Forms.Label
+	Friend WithEvents Label11 As System.Windows.Forms.Label
+	Friend WithEvents Label10 As System.Windows.Forms.Label
+	Friend WithEvents Label9 As System.Windows.Forms.Label
+	Friend WithEvents Label8 As System.Windows.Forms.Label
+	Friend WithEvents Label7 As System.Windows.Forms.Label
+	Friend WithEvents Label6R As System.Windows.Forms.Label
+	Friend WithEvents Label6L As System.Windows.Forms.Label
+	Friend WithEvents Label4R As System.Windows.Forms.Label
+	Friend WithEvents Label4L As System.Windows.Forms.Label
+	Friend WithEvents Label2R As System.Windows.Forms.Label
+	Friend WithEvents Label2L As System.Windows.Forms.Label
+	Friend WithEvents Label5R As System.Windows.Forms.Label
+	Friend WithEvents Label3R As System.Windows.Forms.Label
+End Class
