@@ -174,10 +174,10 @@ LabErr1:
 			Exit Sub
 		End If
 
-		ProcTimr = Timer()
+		ProcTimr = VB.Timer()
 		Call subUpdCnt()
 		'測定開始ーーーーーーー
-		ProcTimr = Timer()
+		ProcTimr = VB.Timer()
 		System.Windows.Forms.Application.DoEvents()
 
 		Shape1.Width = CInt(0.1 * ShapWdth)
@@ -314,7 +314,7 @@ LabErr1:
 
         '完了
         Shape1.Width = ShapWdth
-        ProcTimr = Timer() - ProcTimr
+        ProcTimr = VB.Timer() - ProcTimr
         Call drawP3Print("所要時間(sec)= " + Format(ProcTimr, "0.0"), 2105376, -1, -1)
 		Me.Cursor = System.Windows.Forms.Cursors.Default
 		SagyoChu = 0

@@ -7,7 +7,6 @@ Partial Friend Class PhotBmPlay
 	'-------------- Pict2 --------------
 	'-------------- Pict3 --------------
 	'------------------------
-	Const GykTbl As String = " ,""" & ";~':%()+" & "*!?^\lq" & "9NwBeVr2&" & "#<@>-=C5" & "AtXpyZuLi" & "Jb3asdfvhj" & "7oEkH[/]." & "|`OMgQ6Rc" & "TKUY0zxWF1" & "8PDIS4nGm{" & "_}$"
 	'------------------------
 	
 	

@@ -30,7 +30,7 @@ Partial Friend Class PhotBmPlay
         ' When the undo step reports 1, the operation stops before any buffer is touched.
         If KundoFuka = 1 Then Exit Sub
 
-        ProcTimr = Timer()
+        ProcTimr = DateAndTime.Timer()
 
         '上の行を外すと画像表示が一つおち,bug
         subUpdCnt()
@@ -305,12 +305,12 @@ ErrHnd:
         b1 = LCase(TxtInpDir.Text & "\" & TxtBmpFnam.Text)
         e1 = ""
         drawP3Clear()
-        ProcTimr = Timer()
+        ProcTimr = DateAndTime.Timer()
 
         subP3drwBmp(b1, e1)
 
         ' Timer counts seconds, so this is the draw time in seconds.
-        ProcTimr = CSng(Timer - ProcTimr)
+        ProcTimr = CSng(DateAndTime.Timer - ProcTimr)
         a1 = Format(ProcTimr, "0.00")
         If e1 = "" Then
             LabMssg.Text = "画像なし"

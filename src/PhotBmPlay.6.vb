@@ -37,14 +37,14 @@ Partial Friend Class PhotBmPlay
         End If
 
         Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
-        TmpTimr = Timer
+        TmpTimr = VB.Timer
         BmpWdt4 = BmpWdt2
         BmpHgt4 = BmpHgt2
         ScnHaba4 = ScnHaba2
         ' Only one undo level exists: this copy and the .bin file replace the previous ones.
         ReDim BmpTb4(ScnHaba4 * BmpHgt4 - 1)
         Array.Copy(BmpTb2, BmpTb4, ScnHaba4 * BmpHgt4)
-        TmpTimr = Timer - TmpTimr
+        TmpTimr = VB.Timer - TmpTimr
         If TmpTimr > 1 Then
             drawP3Print("(forUndo)copy_8bit_data_time=" & Format(TmpTimr, "0.000"), 2105376, -1, -1)
         End If
@@ -53,7 +53,7 @@ Partial Friend Class PhotBmPlay
             LabMssg.Text = "16bitﾃﾞｰﾀ書込中(forUndo)"
             drawP3Print("(forUndo)put16bit_dt", 2105376, -1, -1)
             Shape1.Width = CInt(ShapWdth * 0.1)
-            TmpTimr = Timer
+            TmpTimr = VB.Timer
 
             Dim TmpByte16(), TmpByte88() As Byte
             Dim TmpFileNmb As String
@@ -80,12 +80,12 @@ Partial Friend Class PhotBmPlay
             Next
             My.Computer.FileSystem.WriteAllBytes(TmpFileNmb, TmpByte88, False)
 
-            TmpTimr = Timer - TmpTimr
+            TmpTimr = VB.Timer - TmpTimr
             drawP3Print("Time=" & Format(TmpTimr, "0.000"), 2105376, 145, P3TlocY(P3TxCnt))
             LabMssg.Text = ""
         End If
 
-        ProcTimr = Timer
+        ProcTimr = VB.Timer
         ComUndo.Enabled = True
         argUDfuka = 0
         Exit Sub
@@ -144,7 +144,7 @@ ErrHnd:
             Dim Hero4() As Byte
             Dim UndoTime As Single
 
-            UndoTime = Timer
+            UndoTime = VB.Timer
             Hero4 = My.Computer.FileSystem.ReadAllBytes(FileBit16)
             Dim erLoop, erEndLp As Integer
             ' For a file of 2N bytes, UBound is 2N-1 and (2N-2)/2 = N-1, so the loop reads N
@@ -154,7 +154,7 @@ ErrHnd:
                 ' B16Tb2 is not resized, so it must hold at least as many Shorts as the file.
                 B16Tb2(erLoop) = BitConverter.ToInt16(Hero4, erLoop * 2)
             Next
-            UndoTime = Timer - UndoTime
+            UndoTime = VB.Timer - UndoTime
             drawP3Print("(ComUndo)get_16bit:Time=" & Format(UndoTime, "0.000"), 2105376, -1, -1)
         End If
 
@@ -247,7 +247,7 @@ ErrHnd:
         '今現在のbmpTbをtmpに格納
         subForUndo(KundoFuka)
         If KundoFuka = 1 Then : Exit Sub : End If
-        ProcTimr = Timer
+        ProcTimr = VB.Timer
 
         subUpdCnt()
         Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
@@ -388,7 +388,7 @@ ErrHnd:
             subUpdCnt()
         End If
 
-        ProcTimr = Timer - ProcTimr
+        ProcTimr = VB.Timer - ProcTimr
         drawP3Print("所要時間(sec)= " & Format(ProcTimr, "0.0"), 2105376, -1, -1)
 
         Me.Cursor = System.Windows.Forms.Cursors.Default
@@ -498,7 +498,7 @@ err_:
             subForUndo(KundoFuka)
             If KundoFuka = 1 Then : Exit Sub : End If
 
-            ProcTimr = Timer
+            ProcTimr = VB.Timer
 
             subUpdCnt()
 
@@ -609,7 +609,7 @@ err_:
             '-----------------------
             Shape1.Width = ShapWdth '経過バー
             subPutBits2()
-            ProcTimr = Timer - ProcTimr
+            ProcTimr = VB.Timer - ProcTimr
             drawP3Print("所要時間(sec)= " & Format(ProcTimr, "0.0"), 2105376, -1, -1)
             LabMssg.Text = LabMssg.Text & TmpMsg & "変更した。(現在,ｶﾞﾝﾏ補正は併用せず)"
             Me.Cursor = System.Windows.Forms.Cursors.Default
