@@ -300,9 +300,8 @@ ErrHnd:
 
         If TxtBmpFnam.Text = "" Then Exit Sub
 
-        ' The path is lowercased. e1 comes back empty when nothing was drawn, otherwise it holds
-        ' the size text.
-        b1 = LCase(TxtInpDir.Text & "\" & TxtBmpFnam.Text)
+        ' e1 comes back empty when nothing was drawn, otherwise it holds the size text.
+        b1 = TxtInpDir.Text & "\" & TxtBmpFnam.Text
         e1 = ""
         drawP3Clear()
         ProcTimr = DateAndTime.Timer()
@@ -355,7 +354,7 @@ ErrHnd:
             ' This block runs only when the working picture has changes, is wider than 4,
             ' reference-only mode is off and the confirm setting is on. Comparing lowercased paths
             ' tells a reload of the same file from loading a different one.
-            Dim w0 As String = LCase(TxtInpDir.Text & "\" & TxtBmpFnam.Text)
+            Dim w0 As String = TxtInpDir.Text & "\" & TxtBmpFnam.Text
             If IntSett(4) = 1 Then      '参照Drawも有効
                 Dim ee1 As String = ""
                 subP3drwBmp(w0, ee1)
@@ -363,7 +362,7 @@ ErrHnd:
                     LabMssg.Text = "上は「読込予定」画像 (" & ee1 & ")"
                 End If
             End If
-            If w0 = LCase(Pict1Fnam) Then
+            If LCase(w0) = LCase(Pict1Fnam) Then
                 If funMsgBox("現画像は更新されています。" & vbCrLf & vbCrLf _
                     & "Saveせず、Fileから読み直しますか？", MsgBoxStyle.YesNo) = MsgBoxResult.No Then
                     LabMssg.Text = "読み直しCancelした。"
@@ -569,7 +568,7 @@ ErrHnd:
         'Pict1Fnam-->BmpTb0  &  BmpWdt1,BmpHgt1,ScnHabax
         'BmpWdt1,BmpHgt1,ScnHabax/BmpTb0()読込0～
 
-        Dim bmp0 As Bitmap = New Bitmap(Pict1Fnam)      'dispose/finalize必要
+        Dim bmp0 As Bitmap = New Bitmap(Pict1Fnam.Replace("\"c, IO.Path.DirectorySeparatorChar))      'dispose/finalize必要
         Dim bmpDt1 As System.Drawing.Imaging.BitmapData
         BmpWdt1 = bmp0.Width
         BmpHgt1 = bmp0.Height

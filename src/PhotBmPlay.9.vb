@@ -216,7 +216,7 @@ Partial Friend Class PhotBmPlay
 	Private Sub subP3drwBmp(ByVal argPath As String, ByRef argMoj As String)
 		On Error GoTo subP3drwBmp_Error
 		argMoj = ""
-		Dim bmp1w As Bitmap = New Bitmap(argPath)
+		Dim bmp1w As Bitmap = New Bitmap(argPath.Replace("\"c, Path.DirectorySeparatorChar))
 		Dim wide As Integer = bmp1w.Width
 		Dim high As Integer = bmp1w.Height
 		Dim gPw, gPh As Integer
@@ -237,6 +237,7 @@ Partial Friend Class PhotBmPlay
 subP3drwBmp_Error:
 	End Sub
 	Private Sub subSaveImg(ByVal argExt As String, ByVal argPath As String)
+		argPath = argPath.Replace("\"c, Path.DirectorySeparatorChar)
 		Dim bmpw As New Bitmap(BmpWdt1, BmpHgt1, PixelFormat.Format24bppRgb)
 		If IntSett(5) = 1 Then
 			' bmpw now refers to Pict2.Image itself, so the 150 dpi resolution set next also
