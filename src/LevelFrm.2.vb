@@ -422,27 +422,11 @@ ERR_KOWAMOTE:
     End Sub
     '- - - - - - - - - - - - - - - - - - - - - - - - - - 
     Private Sub ComHose_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles ComHose.Click
-        Dim DivRed As Integer, DivGrn As Integer, DivBlu As Integer
-        Dim RFr2 As Integer, RTo2 As Integer, GFr2 As Integer, GTo2 As Integer, BFr2 As Integer, BTo2 As Integer
-        Dim HaniRed As Single, HaniGrn As Single, HaniBlu As Single
-
-        ' These go into form-level fields rather than locals, so their values outlive this
-        ' handler.
-        RedFr = TextBox1L.Text : RedTo = TextBox1R.Text
-        GrnFr = TextBox3L.Text : GrnTo = TextBox3R.Text
-        BluFr = TextBox5L.Text : BluTo = TextBox5R.Text
-        HaniRed = RedTo - RedFr : HaniGrn = GrnTo - GrnFr : HaniBlu = BluTo - BluFr
-        ' These are Integer locals, so non-numeric text throws here, and this handler has no error
-        ' trap.
-        RFr2 = TextBox2L.Text : RTo2 = TextBox2R.Text
-        GFr2 = TextBox4L.Text : GTo2 = TextBox4R.Text
-        BFr2 = TextBox6L.Text : BTo2 = TextBox6R.Text
-        DivRed = RTo2 - RFr2 : DivGrn = GTo2 - GFr2 : DivBlu = BTo2 - BFr2
         ' Cleared so that a marker left from an earlier run cannot be taken for this run's result.
         LabMssg.Text = ""
         Array.Copy(BmpSpTb0, BmpSpTb1, ScnSpHaba * TheHgt)
         subHeikin()
-        If LabMssg.Text.IndexOf("変更ﾅｼ。") >= 0 Then
+        If LabMssg.Text.IndexOf("変更した。") < 0 Then
             LabHosei.Visible = False ' 諧調変更しない場合
             HoseShta = 0
         Else

@@ -40,8 +40,8 @@ Partial Class PhotBmPlay
 		Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
 		For j = 0 To BmpHgt1 - 1
 			If j <= BmpHgt2 - 1 Then
-				For i = 0 To ScnHaba1 - 1
-					If i <= ScnHaba2 - 1 Then
+				For i = 0 To BmpWdt1 * 3 - 1
+					If i <= BmpWdt2 * 3 - 1 Then
 						' Averages only the region both images cover, rounding half up. Example:
 						' 100 and 201 give 151. BmpTb0 and BmpTb2 are indexed with their own row
 						' widths.

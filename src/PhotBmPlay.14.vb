@@ -462,7 +462,7 @@ L0:
 			HistTb(gr, 2) = 0
 		Next gr
 		For Sjkai = 0 To PhotStd.BmpHgt2 - 1
-			For haba = 0 To PhotStd.ScnHaba2 - 3 Step 3
+			For haba = 0 To PhotStd.BmpWdt2 * 3 - 3 Step 3
 				Dim rgbblk As Integer
 				rgbblk = Sjkai * PhotStd.ScnHaba2 + haba
 				' The buffer stores each pixel as blue, green, red, so offset +2 feeds slot 0,

@@ -145,6 +145,7 @@ Partial Friend Class PhotBmPlay
 					subDspWaku()
 					KClipFlg = 0
 					LabMssg.Text = "クリップ位置を解除した。"
+					Call subComEnab("clip", True)
 				End If
 				
 			ElseIf Button = 1 Then

@@ -110,6 +110,7 @@ ErrHnd:
             subDspWaku()
             KClipFlg = 0
             LabMssg.Text = "ｸﾘｯﾋﾟﾝｸﾞ解除した。"
+            Call subComEnab("clip", True)
         End If
 
         ' BmpWdt4 = 0 means no saved copy, either never taken or already used.

@@ -175,7 +175,7 @@ Partial Friend Class PhotBmPlay
 			drawP3Print("埋めの時,ﾋｽﾄｸﾞﾗﾑ調査", &H202020, True, True)
 			For i = 0 To 255 : HistTb(i, 0) = 0 : HistTb(i, 1) = 0 : HistTb(i, 2) = 0 : Next i
 			For CurY = 0 To PhotStd.BmpHgt2 - 1
-				For XPos = 0 To PhotStd.ScnHaba2 - 3 Step 3
+				For XPos = 0 To PhotStd.BmpWdt2 * 3 - 3 Step 3
 					R = PhotStd.BmpTb2((CurY * PhotStd.ScnHaba2) + XPos + 2)
 					G = PhotStd.BmpTb2((CurY * PhotStd.ScnHaba2) + XPos + 1)
 					B = PhotStd.BmpTb2((CurY * PhotStd.ScnHaba2) + XPos + 0)
