@@ -12,17 +12,19 @@ Friend Module UI
     Public Typed As String = Nothing       ' typed into an InputBox first, when set
     Const All As BindingFlags = BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.Instance Or BindingFlags.Static
 
-    Function Start(Optional licensed As Boolean = True) As PhotBmPlay
+    ' firstRun, when given, answers the dialog of a first start in a folder without the ini.
+    Function Start(Optional licensed As Boolean = True, Optional firstRun As Action(Of Form) = Nothing) As PhotBmPlay
         Global.PhotBprjN.My.MyProject.Forms.PhotBmPlay = Nothing
         Dir = Path.Combine(Path.GetTempPath(), "PhotB" & Guid.NewGuid().ToString("N").Substring(0, 8))
         Directory.CreateDirectory(Dir)
-        For Each name In {"PhotBmPlay.ini", "PhotBkinou.txt"}
+        For Each name In If(firstRun Is Nothing, {"PhotBmPlay.ini", "PhotBkinou.txt"}, {})
             File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, name), Path.Combine(Dir, name))
         Next
         Environment.CurrentDirectory = Dir
         Boxes.Clear() : Answer = "Yes" : Typed = Nothing
         Dim f = Global.PhotBprjN.My.MyProject.Forms.PhotBmPlay
-        f.Show()
+        If firstRun Is Nothing Then f.Show() Else Dialogs(AddressOf f.Show, firstRun)
+        If f.IsDisposed Then Return f
         f.Timer1.Enabled = False
         f.All_Start = 0              ' the first tick's licence box is not shown
         If licensed Then f.LiceSw = "YES" : Field(f, "SeiGen") = "991230"
@@ -46,6 +48,15 @@ Friend Module UI
     Sub Mouse(c As Control, method As String, x As Integer, y As Integer, Optional b As MouseButtons = MouseButtons.Left)
         Raise(c, method, New MouseEventArgs(b, 1, x, y, 0))
     End Sub
+
+    Sub Menu(f As PhotBmPlay, index As Integer)
+        f.ListBox1.SelectedIndex = index
+        Raise(f.ListBox1, "OnClick", EventArgs.Empty)
+    End Sub
+
+    Function Run(o As Object, method As String, ParamArray args As Object()) As Object
+        Return o.GetType().GetMethod(method, All).Invoke(o, args)
+    End Function
 
     Sub Bmp(name As String, w As Integer, h As Integer, color As Func(Of Integer, Integer, Color))
         Using b As New Bitmap(w, h, Imaging.PixelFormat.Format24bppRgb)
