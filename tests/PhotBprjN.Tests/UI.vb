@@ -22,6 +22,7 @@ Friend Module UI
         Next
         Environment.CurrentDirectory = Dir
         Boxes.Clear() : Answer = "Yes" : Typed = Nothing
+        PhotStd.BmpWdt1 = 0 : PhotStd.BmpHgt1 = 0 : PhotStd.BmpWdt2 = 0 : PhotStd.BmpHgt2 = 0 : PhotStd.BmpWdt4 = 0  ' as in a new process
         Dim f = Global.PhotBprjN.My.MyProject.Forms.PhotBmPlay
         If firstRun Is Nothing Then f.Show() Else Dialogs(AddressOf f.Show, firstRun)
         If f.IsDisposed Then Return f
