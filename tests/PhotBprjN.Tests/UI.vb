@@ -14,7 +14,9 @@ Friend Module UI
 
     ' firstRun, when given, answers the dialog of a first start in a folder without the ini.
     Function Start(Optional licensed As Boolean = True, Optional firstRun As Action(Of Form) = Nothing) As PhotBmPlay
-        Global.PhotBprjN.My.MyProject.Forms.PhotBmPlay = Nothing
+        With Global.PhotBprjN.My.MyProject.Forms       ' each test is a new process of the program
+            .PhotBmPlay = Nothing : .LevelFrm = Nothing : .SplineFrm = Nothing : .Lens2Spline = Nothing : .FileSel = Nothing
+        End With
         Dir = Path.Combine(Path.GetTempPath(), "PhotB" & Guid.NewGuid().ToString("N").Substring(0, 8))
         Directory.CreateDirectory(Dir)
         For Each name In If(firstRun Is Nothing, {"PhotBmPlay.ini", "PhotBkinou.txt"}, {})
@@ -22,7 +24,8 @@ Friend Module UI
         Next
         Environment.CurrentDirectory = Dir
         Boxes.Clear() : Answer = "Yes" : Typed = Nothing
-        PhotStd.BmpWdt1 = 0 : PhotStd.BmpHgt1 = 0 : PhotStd.BmpWdt2 = 0 : PhotStd.BmpHgt2 = 0 : PhotStd.BmpWdt4 = 0  ' as in a new process
+        PhotStd.BmpWdt1 = 0 : PhotStd.BmpHgt1 = 0 : PhotStd.BmpWdt2 = 0 : PhotStd.BmpHgt2 = 0 : PhotStd.BmpWdt4 = 0
+        PhotStd.ScnHaba1 = 0 : PhotStd.ScnHaba2 = 0 : PhotStd.Lens2SplCnt = 0 : PhotStd.Nsokwai = 0
         Dim f = Global.PhotBprjN.My.MyProject.Forms.PhotBmPlay
         If firstRun Is Nothing Then f.Show() Else Dialogs(AddressOf f.Show, firstRun)
         If f.IsDisposed Then Return f
