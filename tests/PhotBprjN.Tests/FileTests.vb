@@ -2,8 +2,6 @@ Imports System.Drawing.Imaging
 
 ' Jobs 5-7: read, reference draw and save, in folders named with upper-case letters.
 Public Class FileTests
-    Shared ReadOnly Gradient As Func(Of Integer, Integer, Color) = Function(x, y) Color.FromArgb(50 + 2 * x, 30 + 3 * y, 80 + x + y)
-
     <Fact>
     Sub ReadsA24BitAGreyAndAJpegPicture()
         Dim f = Start()

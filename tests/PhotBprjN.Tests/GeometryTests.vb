@@ -1,7 +1,5 @@
 ' Jobs 23-31: geometry, filters and picture handling.
 Public Class GeometryTests
-    Shared ReadOnly Gradient As Func(Of Integer, Integer, Color) = Function(x, y) Color.FromArgb(50 + 2 * x, 30 + 3 * y, 80 + x + y)
-
     Private Shared Function Loaded(Optional w As Integer = 41, Optional h As Integer = 30) As PhotBmPlay
         Dim f = Start()
         Bmp("a.bmp", w, h, Gradient)
@@ -92,6 +90,15 @@ Public Class GeometryTests
         f.ComClipOff.PerformClick()
         Assert.Equal("クリップ位置：解除", f.LabMssg.Text)
         Assert.True(f.ButtRot.Enabled)
+        ' the two other ways out of a shown frame re-enable the buttons too
+        f.ComClip.PerformClick()
+        Assert.False(f.ButtRot.Enabled)
+        Mouse(f.Pict2, "OnMouseDown", 5, 5, MouseButtons.Right)
+        Assert.True(f.ComBReadImg.Enabled And f.ButtRot.Enabled)
+        f.ComClip.PerformClick()
+        f.ComUndo.PerformClick()                           ' undoes the clip above
+        Assert.StartsWith("ｸﾘｯﾋﾟﾝｸﾞ解除した。", f.LabMssg.Text)
+        Assert.True(f.ComBReadImg.Enabled And f.ButtRot.Enabled)
     End Sub
 
     <Fact>
@@ -123,21 +130,6 @@ Public Class GeometryTests
         f.TextKdai_1.Text = "2.0"
         f.ComAGoKdai.PerformClick()
         Assert.Equal("拡大率を指示するとき、縦か横か一方のみ", f.LabMssg.Text)
-    End Sub
-
-    <Fact>
-    Sub ARightClickOnPict2ReleasesTheClipFrameAndTheButtons()
-        Dim f = Loaded(40, 30)
-        f.ComSpeCom.PerformClick()
-        f.ComClip.PerformClick()
-        Assert.False(f.ButtRot.Enabled)
-        Mouse(f.Pict2, "OnMouseDown", 5, 5, MouseButtons.Right)
-        Assert.True(f.ComBReadImg.Enabled And f.ButtRot.Enabled)
-        f.ComWhitBlck.PerformClick()          ' an edit, so that there is something to undo
-        f.ComClip.PerformClick()
-        f.ComUndo.PerformClick()
-        Assert.StartsWith("ｸﾘｯﾋﾟﾝｸﾞ解除した。", f.LabMssg.Text)
-        Assert.True(f.ComBReadImg.Enabled And f.ButtRot.Enabled)
     End Sub
 
     <Fact>

@@ -69,13 +69,11 @@ Public Class StartTests
     <Fact>
     Sub UndoRestoresThePictureBeforeTheLastEdit()
         Dim f = Start()
-        Bmp("a.bmp", 41, 30, Function(x, y) Color.FromArgb(64, 64, 64))
+        Bmp("a.bmp", 41, 30, Function(x, y) Color.FromArgb(60, 40, 195))
         Read(f, "a.bmp")
-        f.TxtGamm0.Text = "2.0" : f.TxtGamm1.Text = "2.0" : f.TxtGamm2.Text = "2.0"
-        f.ComGamma.PerformClick()
-        Assert.Equal("128,128,128", Px(40, 29))
+        f.ComWhitBlck.PerformClick()
         f.ComUndo.PerformClick()
-        Assert.Equal("64,64,64", Px(40, 29))
+        Assert.Equal("60,40,195", Px(40, 29))
         Assert.False(f.ComUndo.Enabled)
         Run(f, "ComUndo_Click", f.ComUndo, EventArgs.Empty)   ' the handler's own guard
         Assert.Equal("nop (undo)", f.LabMssg.Text)

@@ -1,9 +1,7 @@
 ' Jobs 32-34: the sub-forms, driven inside their modal loops.
 Public Class SubFormTests
-    Shared ReadOnly Gradient As Func(Of Integer, Integer, Color) = Function(x, y) Color.FromArgb(50 + 2 * x, 30 + 3 * y, 80 + x + y)
-
     <Fact>
-    Sub LevelFrmMapsTheHistogramRangesOntoTheMainPicture()
+    Sub LevelFrmMapsTheHistogramRangesOntoTheMainPictureAndRefusesBadRanges()
         Dim f = Start()
         f.ButtLvlSlid.PerformClick()
         Assert.Equal("画像が読まれて無いので処理不能。", f.LabMssg.Text)
@@ -19,14 +17,8 @@ Public Class SubFormTests
                 End Sub)
         Assert.Equal({"50", "130", "30", "117", "80", "149"}, {f.TxtRng_1.Text, f.TxtRng_2.Text, f.TxtRng_3.Text, f.TxtRng_4.Text, f.TxtRng_5.Text, f.TxtRng_6.Text})
         Assert.Equal("64,44,55", Px(10, 5))               ' (70,45,95) mapped linearly
-    End Sub
 
-    <Fact>
-    Sub LevelFrmRefusesBadRangesAndLeavesThePicture()
-        Dim f = Start()
-        Bmp("a.bmp", 40, 30, Gradient)
-        Read(f, "a.bmp")
-        Dim before = Px(10, 5), said = ""
+        Dim before = Px(10, 5), said = ""                 ' a refused correction leaves the picture
         Dialogs(Sub() f.ButtLvlSlid.PerformClick(),
                 Sub(l As LevelFrm)
                     l.TextBox1L.Text = "200" : l.TextBox1R.Text = "100"

@@ -10,6 +10,7 @@ Friend Module UI
     Public Boxes As New List(Of String)   ' texts of the message boxes, mBoxFrm and InputBox seen
     Public Answer As String = "Yes"        ' the button that answers them
     Public Typed As String = Nothing       ' typed into an InputBox first, when set
+    Public ReadOnly Gradient As Func(Of Integer, Integer, Color) = Function(x, y) Color.FromArgb(50 + 2 * x, 30 + 3 * y, 80 + x + y)
     Const All As BindingFlags = BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.Instance Or BindingFlags.Static
 
     ' firstRun, when given, answers the dialog of a first start in a folder without the ini.
