@@ -18,6 +18,7 @@ Friend Module UI
         With Global.PhotBprjN.My.MyProject.Forms       ' each test is a new process of the program
             .PhotBmPlay = Nothing : .LevelFrm = Nothing : .SplineFrm = Nothing : .Lens2Spline = Nothing : .FileSel = Nothing
         End With
+        If Dir IsNot Nothing AndAlso Directory.Exists(Dir) Then Directory.Delete(Dir, True)
         Dir = Path.Combine(Path.GetTempPath(), "PhotB" & Guid.NewGuid().ToString("N").Substring(0, 8))
         Directory.CreateDirectory(Dir)
         For Each name In If(firstRun Is Nothing, {"PhotBmPlay.ini", "PhotBkinou.txt"}, {})
