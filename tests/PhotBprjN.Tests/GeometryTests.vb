@@ -162,6 +162,10 @@ Public Class GeometryTests
         Dialogs(Sub() Menu(f, 16))
         Assert.StartsWith("ﾏｰｷﾝｸﾞ終了", f.LabMssg.Text)
         Assert.Contains(PhotStd.BmpTb2.Take(PhotStd.ScnHaba2 * 300), Function(b) b = 128 + 25)
+        Bmp("著作権1.bmp", 20, 10, Function(x, y) If(x < 5, Color.Black, Color.White))
+        Dialogs(Sub() Read(f, "著作権1.bmp"))              ' a copyright file makes the mark table
+        Assert.Contains("(すかしMark作った)", f.LabMssg.Text)
+        Assert.Equal({1, 0}, {CInt(f.BytTbl(4, 9)), CInt(f.BytTbl(5, 9))})
     End Sub
 
     <Fact>

@@ -75,7 +75,7 @@ Public Class SubFormTests
         f.TextWaiRt.Text = "0.1" : f.TextWaiBk.Text = "2"
         f.ComWaiGrph.PerformClick()
         Assert.StartsWith("歪曲率=", f.LabMssg.Text)
-        Dim said = ""
+        Dim said = "", saved = ""
         Dialogs(Sub() f.ComWaiCurv.PerformClick(),
                 Sub(l As Lens2Spline)
                     Dim arc = CType(Field(l, "LArc"), Short(,)), n = CInt(Field(l, "NArc")) \ 2
@@ -88,10 +88,12 @@ Public Class SubFormTests
                     l.TextBox1.Text = "lens1.dat"
                     l.ButtYread.PerformClick()
                     said = l.LabMss2.Text
+                    saved = File.ReadAllText(Path.Combine(Dir, "lens1.dat"))
                 End Sub,
-                Sub(l As Lens2Spline) l.TextBox1.Text = "")      ' a tick for the re-read curve
+                Sub(l As Lens2Spline) l.ButtDel.PerformClick())  ' deletes lens1.dat after a Yes
         Assert.StartsWith("3点", said)
-        Assert.StartsWith(",3,", File.ReadAllText(Path.Combine(Dir, "lens1.dat")).Substring(File.ReadAllText(Path.Combine(Dir, "lens1.dat")).IndexOf(","c)))
+        Assert.StartsWith(",3,", saved.Substring(saved.IndexOf(","c)))
+        Assert.False(File.Exists(Path.Combine(Dir, "lens1.dat")))
         Assert.True(PhotStd.CrvTb(128) > 191.5 + 128 * -2 * 32 / 256 + 5, PhotStd.CrvTb(128).ToString())
         Dim before = Px(0, 0)
         Dialogs(Sub() f.ComWaiInv.PerformClick())
