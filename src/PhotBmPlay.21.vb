@@ -390,6 +390,7 @@ Partial Class PhotBmPlay
 catchIt:
         Me.Cursor = Cursors.Default
         Me.ListBox1.SelectedIndex = -1
+        SagyoChu = 0
         Me.LabMssg.Text = "処理ｴﾗｰ：単純な原因：TextBox値変えてreTry．"
     End Sub
 

@@ -263,7 +263,7 @@ Partial Friend Class PhotBmPlay
 			End If
 		Else
 			drawP3Print("16bitﾃｰﾌﾞﾙで平準化", &H202020, True, True)
-			Call subBoke416(Fuka3, Wght, PhotStd.BmpWdt2, PhotStd.BmpHgt2, PhotStd.BmpTb4)
+			Call subBoke416(Fuka3, Wght, PhotStd.BmpWdt2, PhotStd.BmpHgt2, PhotStd.BmpTb2)
 			drawP3Print(" (s-w)/w=" & VB.Format(((Wght - Fuka3) / Fuka3) * 100, "0.0") & "(%)", &H202020, True, True)
 			CHR = RbokCnt & "," & GbokCnt & "," & BbokCnt : drawP3Print(Mssg0 & "px数R,G,B=" & CHR, &H202020, True, True)
 			If Check2.CheckState = System.Windows.Forms.CheckState.Checked Then

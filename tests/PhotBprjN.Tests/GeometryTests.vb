@@ -162,6 +162,14 @@ Public Class GeometryTests
         Dialogs(Sub() Menu(f, 16))
         Assert.StartsWith("ﾏｰｷﾝｸﾞ終了", f.LabMssg.Text)
         Assert.Contains(PhotStd.BmpTb2.Take(PhotStd.ScnHaba2 * 300), Function(b) b = 128 + 25)
+        f.TextShap8.Text = "abc"                           ' a typing mistake
+        Dialogs(Sub() Menu(f, 16))
+        Assert.Equal("処理ｴﾗｰ：単純な原因：TextBox値変えてreTry．", f.LabMssg.Text)
+        Dialogs(Sub() Read(f, "p.bmp"))                    ' the program is free again
+        f.TextShap8.Text = "30"
+        Dialogs(Sub() Menu(f, 16))
+        Assert.DoesNotContain("application busy.", Boxes)
+        Assert.Contains(PhotStd.BmpTb2.Take(PhotStd.ScnHaba2 * 300), Function(b) b = 128 + 30)
         Bmp("著作権1.bmp", 20, 10, Function(x, y) If(x < 5, Color.Black, Color.White))
         Dialogs(Sub() Read(f, "著作権1.bmp"))              ' a copyright file makes the mark table
         Assert.Contains("(すかしMark作った)", f.LabMssg.Text)

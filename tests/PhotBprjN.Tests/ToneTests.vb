@@ -129,6 +129,13 @@ Public Class ToneTests
         Assert.Contains("Lvl R128～128", P3(f))
         Menu(f, 9)
         Assert.Equal("16bitﾃﾞｰﾀModeのとき選択できません。", f.LabMssg.Text)
+        Bmp("c.bmp", 41, 30, Function(x, y) If((x + y) Mod 2 = 0, Color.FromArgb(100, 100, 100), Color.FromArgb(120, 120, 120)))
+        Dialogs(Sub() Read(f, "c.bmp"))
+        Dialogs(Sub() f.ComNormal.PerformClick())
+        Menu(f, 13)                                     ' 16-bit undo off: normalize keeps to the new picture
+        Dialogs(Sub() Flat(f, 150, 150, 150))
+        Dialogs(Sub() f.ComNormal.PerformClick())
+        Assert.All(Enumerable.Range(0, 41 * 30).Select(Function(i) Px(i Mod 41, i \ 41)), Sub(p) Assert.Equal("150,150,150", p))
         Raise(f.Check16b, "OnClick", EventArgs.Empty)
         Assert.Equal(2, f.B16Tb2.Length)
     End Sub
