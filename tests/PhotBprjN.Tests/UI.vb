@@ -113,7 +113,7 @@ Friend Module UI
             Sub()
                 If Application.OpenForms.Cast(Of Form)().Any(Function(o) o.Visible AndAlso IsBox(o)) Then Return
                 Dim form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(o) o.Visible AndAlso o.Modal)
-                If form Is Nothing Then Return
+                If form Is Nothing OrElse CType(form.GetType().GetProperty("Timer1", All)?.GetValue(form), Timer)?.Enabled Then Return   ' its own setup first
                 If i < steps.Length Then
                     i += 1
                     steps(i - 1)(form)
