@@ -114,6 +114,7 @@ L0:
 	End Sub
 	
 	Private Sub filLIST_DoubleClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles filLIST.DoubleClick
+		If filLIST.SelectedIndex < 0 Then Exit Sub ' no file under the pointer
 		Text1.Text = filLIST.Items(filLIST.SelectedIndex)
 		FName = Text1.Text
 		' A 3-character folder is a drive root already ending in "\": "C:\" gives "C:\a.txt",

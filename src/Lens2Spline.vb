@@ -270,11 +270,11 @@ Friend Class Lens2Spline
 		' Turns the 256 samples into single-pixel steps in LArc, used for hit-testing clicks near
 		' the curve. Each segment walks its longer axis: rows when |dx/dy| < 1, columns otherwise.
 		NArc = 0
-		LArc(0, NArc) = 0
-		LArc(1, NArc) = 0
+		LArc(0, NArc) = SplinX(0)
+		LArc(1, NArc) = SplinY(0)
 
-		BfX = 0
-		BfY = 0
+		BfX = SplinX(0)
+		BfY = SplinY(0)
 
 		For II = 1 To 255
 
@@ -733,7 +733,7 @@ L011:
         Debug.Print("---TextPer_Change KStart=" & KStart)
         ' KStart is 0 during setup and programmatic text changes, so only user edits reset the
         ' curve.
-        If KStart > 0 Then
+        If KStart > 0 And IsNumeric(TextPer.Text) Then ' not a partial entry such as "-"
             ComReset.PerformClick()
         End If
     End Sub
@@ -938,6 +938,17 @@ L011:
             ' "2.50,3,191,0,200,128,271,255". Point I - 1 sits at fields I*2 and I*2 + 1.
             Dim RNSplt() As String = Split(FltXt, ",")
 
+            ' Three to seven points: start, at least one interior point, and end.
+            If CInt(RNSplt(1)) < 3 Or CInt(RNSplt(1)) > 7 Then
+                LabMssg.Text = "ファイルの内容（点数）が不適切"
+                Exit Sub
+            End If
+
+            If UBound(RNSplt) < CInt(RNSplt(1)) * 2 + 1 Then
+                LabMssg.Text = "ファイルの内容（点数）が矛盾"
+                Exit Sub
+            End If
+
             ' Without KStart = 0, TextChanged would run ComReset, set Nsokwai back to 1 and lose
             ' the points being loaded.
             KStart = 0
@@ -945,17 +956,6 @@ L011:
             KStart = 1
 
             Nsokwai = RNSplt(1)
-
-            ' Three to seven points: start, at least one interior point, and end.
-            If Nsokwai < 3 Or Nsokwai > 7 Then
-                LabMssg.Text = "ファイルの内容（点数）が不適切"
-                Exit Sub
-            End If
-
-            If UBound(RNSplt) + 2 < Nsokwai * 2 + 1 Then
-                LabMssg.Text = "ファイルの内容（点数）が矛盾"
-                Exit Sub
-            End If
 
             For I As Integer = 1 To Nsokwai
                 Xsokwai(I - 1) = CInt(RNSplt(I * 2))

@@ -447,11 +447,10 @@ ERR_KOWAMOTE:
             LabMssg.Text = ""
             subHeikin()
             ProcCnt = 0
+            ' As in ComHose, the mark follows the result of the recalculation.
+            HoseShta = If(LabMssg.Text.IndexOf("変更した。") < 0, 0, 1)
+            LabHosei.Visible = (HoseShta = 1)
         End If
-        ' This runs on every call while preview is on, including the three that skip the
-        ' recalculation.
-        LabHosei.Visible = True
-        HoseShta = 1
     End Sub
 
 End Class

@@ -199,6 +199,7 @@ errhand:
                 If HistTb(yoko4, 2) > HistDai Then : HistDai = HistTb(yoko4, 2) : End If
             Next
         End If
+        If HistDai < 1 Then HistDai = 1
 
         ' Each bar is scaled so a count equal to HistDai rises 100 px above the baseline at y=115.
         ' Heights are clamped at y=12 so lines stay below the frame top at y=10.
@@ -286,7 +287,7 @@ errhand:
         Next
 
         For II = 0 To TheHgt - 1
-            For I0 = 0 To ScnSpHaba - 3 Step 3
+            For I0 = 0 To TheWdt * 3 - 3 Step 3
                 jj = BmpSpTb1(II * ScnSpHaba + I0 + 2)
                 ll = BmpSpTb1(II * ScnSpHaba + I0 + 1)
                 kk = BmpSpTb1(II * ScnSpHaba + I0)
@@ -303,6 +304,7 @@ errhand:
             If HistTb(III, 1) > HistDai Then : HistDai = HistTb(III, 1) : End If
             If HistTb(III, 2) > HistDai Then : HistDai = HistTb(III, 2) : End If
         Next
+        If HistDai = 0 Then HistDai = 1 ' only levels 0 and 255
 
         For III = 1 To 255
             ' The x position is the level plus 2 to clear the frame at x=1. A bin holding half of
@@ -378,6 +380,7 @@ errhand:
         'ロック解除
         bmp.UnlockBits(bmpDate)
 
+        If SplPict.Image IsNot Nothing Then SplPict.Image.Dispose()
         SplPict.Image = Nothing
         SplPict.Image = bmp
 
@@ -433,7 +436,7 @@ errhand:
 
         LabichL(1) = 4 : LabichL(2) = 4 : LabichL(3) = 4 : LabichL(4) = 4 : LabichL(5) = 4 : LabichL(6) = 4
         LabichR(1) = 256 : LabichR(2) = 256 : LabichR(3) = 256 : LabichR(4) = 256 : LabichR(5) = 256 : LabichR(6) = 256
-        LabichLold(1) = 4 : LabichLold(2) = 4 : LabichLold(3) = 4 : LabichLold(4) = 4 : LabichLold(5) = 4 : LabichRold(6) = 4
+        LabichLold(1) = 4 : LabichLold(2) = 4 : LabichLold(3) = 4 : LabichLold(4) = 4 : LabichLold(5) = 4 : LabichLold(6) = 4
         LabichRold(1) = 256 : LabichRold(2) = 256 : LabichRold(3) = 256 : LabichRold(4) = 256 : LabichRold(5) = 256 : LabichRold(6) = 256
         TxtRng_1.Text = CStr(0) : TxtRng_2.Text = CStr(255)
         TxtRng_3.Text = CStr(0) : TxtRng_4.Text = CStr(255)
@@ -555,6 +558,7 @@ errhand:
         Dim pixel As System.Drawing.Color
 
         pixel = bmp.GetPixel(X, Y)
+        bmp.Dispose()
         r1 = pixel.R
         g1 = pixel.G
         b1 = pixel.B

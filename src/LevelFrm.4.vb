@@ -32,7 +32,7 @@ Partial Friend Class LevelFrm
             Y1 = P3LinTb(1, K)          'Y1
             X2 = P3LinTb(2, K)          'X2
             Y2 = P3LinTb(3, K)          'Y2
-            P3 = New System.Drawing.Pen(System.Drawing.Color.FromArgb(A, B, C), 1)
+            P3 = New System.Drawing.Pen(System.Drawing.Color.FromArgb(A, B, C), P3LColr(3, K))
             G.DrawLine(P3, X1, Y1, X2, Y2)
             P3.Dispose()
         Next K
@@ -50,14 +50,14 @@ Partial Friend Class LevelFrm
         ' At most 2001 lines are kept, indexes 0 to 2000, so the second dimension of P3LColr and
         ' P3LinTb needs an upper bound of at least 2000. Past that the line is still drawn now but
         ' not stored, so drawP3Draw will not repeat it.
+        ' argColr holds red in the low byte, green in the next and blue in the third; e.g.
+        ' &H123456 gives R 86, G 52, B 18. It must lie in 0 to &HFFFFFF, or a part falls
+        ' outside 0 to 255 and the Byte store throws.
+        A = argColr \ &H10000
+        B = (argColr - A * 65536) \ &H100
+        C = argColr - A * 65536 - B * &H100
         If P3LiCnt < 2000 Then
             P3LiCnt = P3LiCnt + 1 '描画データに追加
-            ' argColr holds red in the low byte, green in the next and blue in the third; e.g.
-            ' &H123456 gives R 86, G 52, B 18. It must lie in 0 to &HFFFFFF, or a part falls
-            ' outside 0 to 255 and the Byte store throws.
-            A = argColr \ &H10000
-            B = (argColr - A * 65536) \ &H100
-            C = argColr - A * 65536 - B * &H100
             P3LColr(0, P3LiCnt) = C '色R
             P3LColr(1, P3LiCnt) = B '色G
             P3LColr(2, P3LiCnt) = A '色B

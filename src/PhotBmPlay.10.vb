@@ -471,7 +471,7 @@ Partial Friend Class PhotBmPlay
         '
     End Sub
     Private Sub ComARot_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles ComARot.Click
-        On Error Resume Next
+        On Error GoTo ErrHnd
         '
         '実行中処理x
         '
@@ -578,7 +578,7 @@ Partial Friend Class PhotBmPlay
         TextKdai_0.Text = "1.0"
         TextKdai_1.Text = "1.0"
         Exit Sub
-        '
+ErrHnd:
         LabMssg.Text = "画像回転：基準４点指示でエラー発生。"
         '
     End Sub

@@ -574,7 +574,7 @@ ErrorHandler:
 			gaiHy = 1
 		End If
 		
-		If gaiHx < 0.5 Then
+		If gaiHx > 2 Then
 			LabMssg.Text = LabMssg.Text & "元幅*2<新画像幅：処理せず"
 			Err.Number = 1
 			Exit Sub

@@ -510,7 +510,7 @@ Wait_fi2:
 		tima2 = DateAndTime.Timer
 		ioCnt = ioCnt + 1
 		Wait_file.Write(Format(tima2, "0.0000") & " " & ioCnt.ToString & vbCrLf)
-		If tima2 > tima1 + 0.01 Then
+		If tima2 > tima1 + 0.01 Or tima2 < tima1 Then ' Timer goes back to 0 at midnight
 			GoTo Wait_fi9
 		End If
 		GoTo Wait_fi2

@@ -160,7 +160,7 @@ Partial Friend Class PhotBmPlay
 					Gcod = (yn * PhotStd.ScnHaba2 + (xn * 3))
 					' The upper bound leaves room for Gcod+1 and Gcod+2, the green and red bytes
 					' read next.
-					If 0 <= Gcod And Gcod <= PhotStd.ScnHaba2 * PhotStd.BmpHgt2 - 3 Then
+					If 0 <= Gcod And xn < PhotStd.BmpWdt2 And Gcod <= PhotStd.ScnHaba2 * PhotStd.BmpHgt2 - 3 Then
 						gBl = PhotStd.BmpTb2(Gcod)
 						gGu = PhotStd.BmpTb2(Gcod + 1)
 						gRh = PhotStd.BmpTb2(Gcod + 2)

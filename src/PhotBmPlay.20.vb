@@ -158,13 +158,13 @@ Partial Friend Class PhotBmPlay
 		LinWidth = argWdt
 		If LinWidth = 0 Then LinWidth = 1
 		
+		sRGB_R = argColr \ &H10000
+		sRGB_G = (argColr - sRGB_R * &H10000) \ &H100
+		sRGB_B = (argColr - sRGB_R * &H10000 - sRGB_G * &H100)
 		' Past the limit, the line is still drawn but not stored, so drawP3Draw will not replay
 		' it.
 		If P3LiCnt < 2000 Then 'Line最大本数 2000 本
 			P3LiCnt = P3LiCnt + 1
-			sRGB_R = argColr \ &H10000
-			sRGB_G = (argColr - sRGB_R * &H10000) \ &H100
-			sRGB_B = (argColr - sRGB_R * &H10000 - sRGB_G * &H100)
 			
 			P3LColr(0, P3LiCnt) = sRGB_B
 			P3LColr(1, P3LiCnt) = sRGB_G

@@ -359,10 +359,11 @@ Partial Class PhotBmPlay
                         Next
                     Next
                 Else
-                    Me.LabMssg.Text &= " Paste対象外のPixelFormat" : Exit Sub
+                    obBmp.UnlockBits(obBmpDat) : obBmp.Dispose()
+                    Me.LabMssg.Text &= " Paste対象外のPixelFormat" : Me.Cursor = Cursors.Default : Exit Sub
                 End If
                 ' The bits must be unlocked before the bitmap is released.
-                obBmp.UnlockBits(obBmpDat) : Call subPutBits2()
+                obBmp.UnlockBits(obBmpDat) : obBmp.Dispose() : Call subPutBits2()
                 Call subDspP2Img()
 
                 ' Picture 1 takes the same dimensions and stride as the pasted picture 2.

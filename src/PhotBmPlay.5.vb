@@ -63,7 +63,7 @@ Partial Friend Class PhotBmPlay
                     BmpTb2((w0 * ScnHaba2) + (i1 * 3) + 2) = mm
                 Next i1
                 '処理中表示
-                If j - (j \ 400 * 400) = 0 Then
+                If j - (j \ 400) * 400 = 0 Then
                     ' Every 400 rows queued window events run and the bar is set to the finished
                     ' share of ShapWdth. For example, ShapWdth 300, BmpHgt2 1200 and j 400 give
                     ' width 100. The cursor is set again because events handled in between can
@@ -102,7 +102,7 @@ Partial Friend Class PhotBmPlay
                     BmpTb2((j * ScnHaba2) + (w0 * 3) + 2) = mm
                 Next i1
                 '処理中表示
-                If j - (j \ 400 * 400) = 0 Then
+                If j - (j \ 400) * 400 = 0 Then
                     System.Windows.Forms.Application.DoEvents()
                     Shape1.Width = CInt((ShapWdth * j) / BmpHgt2)
                     Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
@@ -133,7 +133,7 @@ Partial Friend Class PhotBmPlay
                     BmpTb2((w0 * ScnHaba2) + (w1 * 3) + 2) = mm
                 Next i1
                 '処理中表示
-                If j - (j \ 400 * 400) = 0 Then
+                If j - (j \ 400) * 400 = 0 Then
                     System.Windows.Forms.Application.DoEvents()
                     Shape1.Width = CInt((ShapWdth * j) / BmpHgt2)
                     Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
@@ -159,7 +159,7 @@ Partial Friend Class PhotBmPlay
                     BmpTb2((j * ScnHaba2) + (w1 * 3) + 2) = mm
                 Next i1
                 '処理中表示
-                If j - (j \ 400 * 400) = 0 Then
+                If j - (j \ 400) * 400 = 0 Then
                     System.Windows.Forms.Application.DoEvents()
                     Shape1.Width = CInt((ShapWdth * j) / BmpHgt2)
                     Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
@@ -186,7 +186,7 @@ Partial Friend Class PhotBmPlay
                     BmpTb2((w0 * ScnHaba2) + (i1 * 3) + 2) = mm
                 Next i1
                 '処理中表示
-                If j - (j \ 400 * 400) = 0 Then
+                If j - (j \ 400) * 400 = 0 Then
                     System.Windows.Forms.Application.DoEvents()
                     Shape1.Width = CInt((ShapWdth * j) / BmpHgt2)
                     Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
@@ -423,6 +423,7 @@ ErrHnd:
             drawP3Print("これは(画像補正)対象外のPixelFormat", RGB(0, 0, 0), -1, -1)
             LabMssg.Text &= " ←（画像補正）対象外のPixelFormat"
             Me.Cursor = System.Windows.Forms.Cursors.Default
+            If Img1OnlyFlg = 1 Then Pict1Fnam = e1
             Exit Sub
         ElseIf ColrBytes = 1 Then   '白黒
             drawP3Print("ColorBytes=1の時、", RGB(160, 0, 0), -1, -1)
@@ -556,6 +557,7 @@ ErrHnd:
         LabMssg.Text = "Error：原因はFileが無い,または" & vbCrLf _
             & "Image(bmp/tif/jpg)でない,など"
         Me.Cursor = System.Windows.Forms.Cursors.Default
+        If Img1OnlyFlg = 1 Then Pict1Fnam = e1
 
     End Sub
 
@@ -585,6 +587,7 @@ ErrHnd:
         If bmpDt1.PixelFormat = Imaging.PixelFormat.Format8bppIndexed Then ColrBytes = 1
         If ColrBytes = 0 Then
             LabMssg.Text &= "(" & bmpDt1.PixelFormat.ToString & ")"
+            bmp0.UnlockBits(bmpDt1)
 
         Else
             ScnHabax = bmpDt1.Stride    'bmpDt1.Width * 3の4倍数
@@ -601,6 +604,7 @@ ErrHnd:
             bmp0.UnlockBits(bmpDt1)
 
         End If
+        bmp0.Dispose()
 
     End Sub
 
@@ -660,6 +664,7 @@ ErrHnd:
         ptr1 = bmpDt1.Scan0     'PictData先頭ポインタ
         ScnHaba2 = bmpDt1.Stride  'bmpDt1.Width * 3の4倍数
         bmp0.UnlockBits(bmpDt1)
+        bmp0.Dispose()
 
     End Sub
     Private Sub subPutBits2()
@@ -708,7 +713,7 @@ ErrHnd:
                 B16Tb2(aa + 2) = BmpTb2(aa + 2) * 100
             Next jj
             ' The bar is updated every 100 rows.
-            If bb - (bb \ 100 * 100) = 0 Then
+            If bb - (bb \ 100) * 100 = 0 Then
                 System.Windows.Forms.Application.DoEvents()
                 Shape1.Width = CInt((ShapWdth * bb) / BmpHgt2)
                 Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
@@ -741,7 +746,7 @@ ErrHnd:
                 BmpTb2(aa + 1) = mm
                 BmpTb2(aa + 2) = kk
             Next jj
-            If bb - (bb \ 100 * 100) = 0 Then
+            If bb - (bb \ 100) * 100 = 0 Then
                 System.Windows.Forms.Application.DoEvents()
                 Shape1.Width = CInt((ShapWdth * bb) / BmpHgt2)
                 Me.Cursor = System.Windows.Forms.Cursors.WaitCursor

@@ -91,6 +91,8 @@ Partial Friend Class PhotBmPlay
         Exit Sub
 ErrHnd:
         drawP3Print("<subForUndo>16bit:Error at move_proc.", 2105376, -1, -1)
+        Me.Cursor = System.Windows.Forms.Cursors.Default
+        SagyoChu = 0
     End Sub
 	
 	Private Sub ComUndo_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles ComUndo.Click
@@ -302,7 +304,7 @@ ErrHnd:
                 End If
                 ' Every 100th row the UI is pumped and the bar is set to the fraction done. For
                 ' example, row 300 of 1200 gives a quarter of ShapWdth.
-                If vLoop - vLoop \ 100 * 100 = 0 Then
+                If vLoop - (vLoop \ 100) * 100 = 0 Then
                     System.Windows.Forms.Application.DoEvents()
                     Shape1.Width = (vLoop / BmpHgt2) * ShapWdth
                     Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
@@ -363,7 +365,7 @@ ErrHnd:
                     Next uLoop
                 End If
                 '- 経過バーの表示
-                If vLoop - vLoop \ 100 * 100 = 0 Then
+                If vLoop - (vLoop \ 100) * 100 = 0 Then
                     System.Windows.Forms.Application.DoEvents()
                     Shape1.Width = (vLoop / BmpHgt2) * ShapWdth
                     Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
@@ -386,7 +388,6 @@ ErrHnd:
         Else
             LabMssg.Text = LabMssg.Text & "諧調の制限：(" & TmpMsg & ")実行した。"
             drawP3Print("諧調の制限：(" & TmpMsg & ")実行した。", 2105376, -1, -1)
-            subUpdCnt()
         End If
 
         ProcTimr = VB.Timer - ProcTimr
@@ -417,6 +418,7 @@ err_:
         Dim EndingLine, EndingByte As Integer
         Dim ABSpntr As Integer
 
+        On Error GoTo err_
         TmpMsg = ""
         LabMssg.Text = ""
         RedFr = CInt(TxtRng_1.Text)
@@ -497,15 +499,14 @@ err_:
             '=========================================
             '今現在のbmpTbをtmpに格納
             subForUndo(KundoFuka)
-            If KundoFuka = 1 Then : Exit Sub : End If
+            If KundoFuka = 1 Then : Me.Cursor = System.Windows.Forms.Cursors.Default : Exit Sub : End If
 
             ProcTimr = VB.Timer
 
             subUpdCnt()
 
-            ' The rChg/gChg/bChg flags only decide whether the edit runs at all. Once it runs, all
-            ' three channels of every eligible pixel are remapped, in both the 8-bit and 16-bit
-            ' branches.
+            ' Only the channels selected by rChg/gChg/bChg are remapped, in both the 8-bit and
+            ' 16-bit branches; the others keep their levels.
             If B16Flag = 0 Then
                 '=======================================
                 ABSpntr = 0
@@ -519,31 +520,37 @@ err_:
                         End If
                         If ABSpntr <= RedTo + GrnTo + BluTo Then
                             '（対象：輝度差10以上、252以下）
-                            TmpVal4 = ((BmpTb2(vLoop * ScnHaba2 + uLoop + 2) - RedFr) _
-                                  * R_DeltRat / R_Nsa + R_Num1)
-                            If TmpVal4 < 0 Then : TmpVal4 = 0
-                            ElseIf 255 < TmpVal4 Then : TmpVal4 = 255
+                            If rChg = 1 Then
+                                TmpVal4 = ((BmpTb2(vLoop * ScnHaba2 + uLoop + 2) - RedFr) _
+                                      * R_DeltRat / R_Nsa + R_Num1)
+                                If TmpVal4 < 0 Then : TmpVal4 = 0
+                                ElseIf 255 < TmpVal4 Then : TmpVal4 = 255
+                                End If
+                                ' TmpVal4 was clamped to 0..255 just above, so Fix(x+0.5) rounds half
+                                ' up and always fits a byte.
+                                BmpTb2(vLoop * ScnHaba2 + uLoop + 2) = Fix(TmpVal4 + 0.5)
                             End If
-                            ' TmpVal4 was clamped to 0..255 just above, so Fix(x+0.5) rounds half
-                            ' up and always fits a byte.
-                            BmpTb2(vLoop * ScnHaba2 + uLoop + 2) = Fix(TmpVal4 + 0.5)
 
-                            TmpVal4 = ((BmpTb2(vLoop * ScnHaba2 + uLoop + 1) - GrnFr) _
-                                    * G_DeltRat / G_Nsa + G_Num1)
-                            If TmpVal4 < 0 Then : TmpVal4 = 0
-                            ElseIf 255 < TmpVal4 Then : TmpVal4 = 255
+                            If gChg = 1 Then
+                                TmpVal4 = ((BmpTb2(vLoop * ScnHaba2 + uLoop + 1) - GrnFr) _
+                                        * G_DeltRat / G_Nsa + G_Num1)
+                                If TmpVal4 < 0 Then : TmpVal4 = 0
+                                ElseIf 255 < TmpVal4 Then : TmpVal4 = 255
+                                End If
+                                BmpTb2(vLoop * ScnHaba2 + uLoop + 1) = Fix(TmpVal4 + 0.5)
                             End If
-                            BmpTb2(vLoop * ScnHaba2 + uLoop + 1) = Fix(TmpVal4 + 0.5)
 
-                            TmpVal4 = ((BmpTb2(vLoop * ScnHaba2 + uLoop) - BluFr) _
-                                   * B_DeltRat / B_Nsa + B_Num1)
-                            If TmpVal4 < 0 Then : TmpVal4 = 0
-                            ElseIf 255 < TmpVal4 Then : TmpVal4 = 255
+                            If bChg = 1 Then
+                                TmpVal4 = ((BmpTb2(vLoop * ScnHaba2 + uLoop) - BluFr) _
+                                       * B_DeltRat / B_Nsa + B_Num1)
+                                If TmpVal4 < 0 Then : TmpVal4 = 0
+                                ElseIf 255 < TmpVal4 Then : TmpVal4 = 255
+                                End If
+                                BmpTb2(vLoop * ScnHaba2 + uLoop) = Fix(TmpVal4 + 0.5)
                             End If
-                            BmpTb2(vLoop * ScnHaba2 + uLoop) = Fix(TmpVal4 + 0.5)
                         End If
                     Next uLoop
-                    If vLoop - vLoop \ 100 * 100 = 0 Then
+                    If vLoop - (vLoop \ 100) * 100 = 0 Then
                         System.Windows.Forms.Application.DoEvents()
                         Shape1.Width = (vLoop / BmpHgt2) * ShapWdth
                         Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
@@ -572,33 +579,39 @@ err_:
                         ' C is not applied.
                         ABSpntr = vLoop * ScnHaba2 + uLoop * 3
                         '赤処理
-                        Tmpval2 = B16Tb2(ABSpntr + 2)
-                        TmpVal4 = ((Tmpval2 - RedFr) * R_DeltRat / R_Nsa + R_Num1)
-                        ' 16-bit levels are 100 times the 8-bit level (255 becomes 25500). The
-                        ' clamp allows headroom below 0 and above 25500 while staying inside the
-                        ' Short range (max 32767).
-                        If TmpVal4 < -7200 Then : TmpVal4 = -7200
-                        ElseIf TmpVal4 > 32700 Then : TmpVal4 = 32700
+                        If rChg = 1 Then
+                            Tmpval2 = B16Tb2(ABSpntr + 2)
+                            TmpVal4 = ((Tmpval2 - RedFr) * R_DeltRat / R_Nsa + R_Num1)
+                            ' 16-bit levels are 100 times the 8-bit level (255 becomes 25500). The
+                            ' clamp allows headroom below 0 and above 25500 while staying inside the
+                            ' Short range (max 32767).
+                            If TmpVal4 < -7200 Then : TmpVal4 = -7200
+                            ElseIf TmpVal4 > 32700 Then : TmpVal4 = 32700
+                            End If
+                            ' After the clamp the value can be negative. Fix truncates toward zero, so
+                            ' here -10.7 + 0.5 gives -10.
+                            B16Tb2(ABSpntr + 2) = Fix(TmpVal4 + 0.5)
                         End If
-                        ' After the clamp the value can be negative. Fix truncates toward zero, so
-                        ' here -10.7 + 0.5 gives -10.
-                        B16Tb2(ABSpntr + 2) = Fix(TmpVal4 + 0.5)
                         '緑処理
-                        Tmpval2 = B16Tb2(ABSpntr + 1)
-                        TmpVal4 = ((Tmpval2 - GrnFr) * G_DeltRat / G_Nsa + G_Num1)
-                        If TmpVal4 < -7200 Then : TmpVal4 = -7200
-                        ElseIf TmpVal4 > 32700 Then : TmpVal4 = 32700
+                        If gChg = 1 Then
+                            Tmpval2 = B16Tb2(ABSpntr + 1)
+                            TmpVal4 = ((Tmpval2 - GrnFr) * G_DeltRat / G_Nsa + G_Num1)
+                            If TmpVal4 < -7200 Then : TmpVal4 = -7200
+                            ElseIf TmpVal4 > 32700 Then : TmpVal4 = 32700
+                            End If
+                            B16Tb2(ABSpntr + 1) = Fix(TmpVal4 + 0.5)
                         End If
-                        B16Tb2(ABSpntr + 1) = Fix(TmpVal4 + 0.5)
                         '青処理
-                        Tmpval2 = B16Tb2(ABSpntr)
-                        TmpVal4 = ((Tmpval2 - BluFr) * B_DeltRat / B_Nsa + B_Num1)
-                        If TmpVal4 < -7200 Then : TmpVal4 = -7200
-                        ElseIf TmpVal4 > 32700 Then : TmpVal4 = 32700
+                        If bChg = 1 Then
+                            Tmpval2 = B16Tb2(ABSpntr)
+                            TmpVal4 = ((Tmpval2 - BluFr) * B_DeltRat / B_Nsa + B_Num1)
+                            If TmpVal4 < -7200 Then : TmpVal4 = -7200
+                            ElseIf TmpVal4 > 32700 Then : TmpVal4 = 32700
+                            End If
+                            B16Tb2(ABSpntr) = Fix(TmpVal4 + 0.5)
                         End If
-                        B16Tb2(ABSpntr) = Fix(TmpVal4 + 0.5)
                     Next uLoop
-                    If vLoop - vLoop \ 100 * 100 = 0 Then
+                    If vLoop - (vLoop \ 100) * 100 = 0 Then
                         System.Windows.Forms.Application.DoEvents()
                         Shape1.Width = (vLoop / BmpHgt2) * ShapWdth
                         Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
@@ -617,6 +630,7 @@ err_:
             SagyoChu = 0
             Exit Sub
         End If
+err_:
         Me.Cursor = System.Windows.Forms.Cursors.Default
         LabMssg.Text = "平均化：ｴﾗｰ"
         SagyoChu = 0

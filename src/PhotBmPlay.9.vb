@@ -239,6 +239,7 @@ subP3drwBmp_Error:
 	Private Sub subSaveImg(ByVal argExt As String, ByVal argPath As String)
 		argPath = argPath.Replace("\"c, Path.DirectorySeparatorChar)
 		Dim bmpw As New Bitmap(BmpWdt1, BmpHgt1, PixelFormat.Format24bppRgb)
+		bmpw.Dispose()
 		If IntSett(5) = 1 Then
 			' bmpw now refers to Pict2.Image itself, so the 150 dpi resolution set next also
 			' applies to the displayed image.
@@ -355,8 +356,8 @@ subP3drwBmp_Error:
 		Dim sak6, shift, pix2 As Single
 		Dim minshft As Single
 		Dim naan2, naan3 As Integer
-		minshft = CSng(TextWmix.Text) 'データ型に注意
-		' Values outside 0.1 to 1.0 fall back to 0.1.
+		minshft = Val(TextWmix.Text) 'データ型に注意
+		' Values outside 0.1 to 1.0, and text that is not a number, fall back to 0.1.
 		If minshft < 0.1 Or minshft > 1.0 Then minshft = 0.1
 		Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
 		Shape1.Width = 0

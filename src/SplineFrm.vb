@@ -696,6 +696,7 @@ Friend Class SplineFrm
 		bytNumb = ScnSpHaba * TheHgt
 		System.Runtime.InteropServices.Marshal.Copy(BmpSpTb1, 0, scan0, bytNumb)
 		APicture.UnlockBits(BmpDat)
+		If SplPict.Image IsNot Nothing Then SplPict.Image.Dispose()
 		SplPict.Image = Nothing
 		SplPict.Image = APicture
 	End Sub
@@ -847,12 +848,18 @@ Friend Class SplineFrm
 		Dim ibuf2(21) As String
 		Dim ii As Integer
 		If System.IO.File.Exists(pathNm) = True Then
+			Dim oldTb() As String = ShfTb.Clone()
 			lines = My.Computer.FileSystem.ReadAllText(pathNm, System.Text.Encoding.UTF8)
 			ibuf2 = Split(lines, vbCrLf, 21)
 			For ii = 0 To 20
 				ShfTb(ii) = ibuf2(ii)
 			Next ii
+			Err.Clear()
 			subRenewTb()
+			If Err.Number <> 0 Then ' a row that is not six numbers: the table stays as it was
+				ShfTb = oldTb : subRenewTb()
+				LabMssg.Text = "tonshft.txtの内容が不適切：読込まず"
+			End If
 		End If
 	End Sub
 	Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
@@ -1178,6 +1185,7 @@ lastof3:
 				Next ip
 				If ib > 0 Then
 					subDspSokbak()
+					subDspSpln()
 					For ip = PhotStd.Nsokbak - 1 To ib Step -1
 						PhotStd.Xsokbak(ip + 1) = PhotStd.Xsokbak(ip)
 						PhotStd.Ysokbak(ip + 1) = PhotStd.Ysokbak(ip)
@@ -1185,7 +1193,9 @@ lastof3:
 					PhotStd.Nsokbak = PhotStd.Nsokbak + 1
 					PhotStd.Xsokbak(ib) = iq
 					PhotStd.Ysokbak(ib) = [is]
+					subMakeSpln()
 					subDspSokbak()
+					subDspSpln()
 					Kmove = ib + 1
 					subGazoHose()
 				End If

@@ -25,7 +25,7 @@ Public Class StartTests
 
     <Fact>
     Sub FileSelSetsTheFolderThePatternAndTheFile()
-        Dim f = Start()
+        Dim f = Start(), failed As Exception = Nothing
         Directory.CreateDirectory(Path.Combine(Dir, "Pics"))
         For Each name In {"b.bmp", "C.Bmp"}
             Bmp(Path.Combine("Pics", name), 4, 4, Function(x, y) Color.Red)
@@ -36,9 +36,12 @@ Public Class StartTests
                 Sub(s As FileSel)
                     s.dirLIST.Path = Path.Combine(Dir, "Pics")
                     s.Combo1.Text = "*.bmp"
+                    s.filLIST.SelectedIndex = -1                ' a double-click where no file is
+                    Try : Raise(s.filLIST, "OnDoubleClick", EventArgs.Empty) : Catch ex As Exception : failed = ex : End Try
                     s.filLIST.SelectedIndex = 1
                     s.ComOK.PerformClick()
                 End Sub)
+        Assert.Null(failed)
         Assert.Equal(Path.Combine(Dir, "Pics"), f.TxtInpDir.Text)
         Assert.Equal({"b.bmp", "C.Bmp"}, f.FilList1.Items.Cast(Of String)())
         Assert.Equal("C.Bmp", f.TxtBmpFnam.Text)
@@ -77,6 +80,17 @@ Public Class StartTests
         Assert.False(f.ComUndo.Enabled)
         Run(f, "ComUndo_Click", f.ComUndo, EventArgs.Empty)   ' the handler's own guard
         Assert.Equal("nop (undo)", f.LabMssg.Text)
+
+        Raise(f.Check16b, "OnClick", EventArgs.Empty)          ' 16-bit undo goes to .\b16tb2.bin
+        Read(f, "a.bmp")
+        Directory.CreateDirectory(Path.Combine(Dir, "b16tb2.bin"))   ' so that copy can't be written
+        f.TxtGamm0.Text = "2.0" : f.TxtGamm1.Text = "2.0" : f.TxtGamm2.Text = "2.0"
+        f.ComGamma.PerformClick()
+        Assert.Equal("60,40,195", Px(40, 29))
+        Directory.Delete(Path.Combine(Dir, "b16tb2.bin"))
+        Dialogs(Sub() f.ComGamma.PerformClick())                ' the failed copy left the program free
+        Assert.DoesNotContain("application busy.", Boxes)
+        Assert.NotEqual("60,40,195", Px(40, 29))
     End Sub
 
     <Fact>

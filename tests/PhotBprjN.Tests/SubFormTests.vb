@@ -33,6 +33,19 @@ Public Class SubFormTests
                 End Sub)
         Assert.Equal(before, Px(10, 5))
         Assert.True(said.Contains("平均化：ｴﾗｰ"), said)
+
+        Dim failed As Exception = Nothing                 ' the histogram of a 7-wide picture, then of black and white
+        For Each p In {"h7.bmp", "bw.bmp"}
+            Bmp(p, 7, 30, If(p = "bw.bmp", Function(x, y) If(x < 3, Color.Black, Color.White), Function(x, y) Color.FromArgb(100 + 5 * x, 120, 140)))
+            Dialogs(Sub() Read(f, p))
+            Dialogs(Sub() f.ButtLvlSlid.PerformClick(),
+                    Sub(l As LevelFrm)
+                        Try : l.ComHstGrm.PerformClick() : Catch ex As Exception : failed = ex : End Try
+                        said = l.LabMssg.Text
+                    End Sub)
+            Assert.Null(failed)
+            Assert.StartsWith(If(p = "bw.bmp", "Red:0-255", "Red:100-130"), said)
+        Next
     End Sub
 
     <Fact>
@@ -89,14 +102,20 @@ Public Class SubFormTests
                     l.ButtYread.PerformClick()
                     said = l.LabMss2.Text
                     saved = File.ReadAllText(Path.Combine(Dir, "lens1.dat"))
+                    File.WriteAllText(Path.Combine(Dir, "short.dat"), "2.50,3,191,0,200,128")   ' two fields short
+                    l.TextBox1.Text = "short.dat"
+                    Try : l.ButtYread.PerformClick() : Catch ex As Exception : said &= ex.Message : End Try
+                    said &= l.LabMssg.Text
+                    l.TextBox1.Text = "lens1.dat"
                 End Sub,
                 Sub(l As Lens2Spline) l.ButtDel.PerformClick())  ' deletes lens1.dat after a Yes
         Assert.StartsWith("3点", said)
+        Assert.EndsWith("ファイルの内容（点数）が矛盾", said)
         Assert.StartsWith(",3,", saved.Substring(saved.IndexOf(","c)))
         Assert.False(File.Exists(Path.Combine(Dir, "lens1.dat")))
         Assert.True(PhotStd.CrvTb(128) > 191.5 + 128 * -2 * 32 / 256 + 5, PhotStd.CrvTb(128).ToString())
         Dim before = Px(0, 0)
         Dialogs(Sub() f.ComWaiInv.PerformClick())
-        Assert.NotEqual(before, Px(0, 0))
+        Assert.True(before <> Px(0, 0), f.LabMssg.Text)
     End Sub
 End Class

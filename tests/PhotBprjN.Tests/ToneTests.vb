@@ -65,6 +65,12 @@ Public Class ToneTests
         f.TxtRng_3.Text = "0" : f.TxtRng_4.Text = "255" : f.TxtRng_5.Text = "0" : f.TxtRng_6.Text = "255"
         f.ComHeikin.PerformClick()
         Assert.Equal({"0,120,140", "255,120,140"}, {Px(0, 0), Px(6, 29)})
+        f.TxtRng_1.Text = "0" : f.TxtRng_2.Text = "200" : f.TxtRng_3.Text = "120" : f.TxtRng_4.Text = "120"
+        f.ComHeikin.PerformClick()                      ' red alone is mapped; green's one level is left
+        Assert.Equal({"163,120,140", "R変更した。(現在,ｶﾞﾝﾏ補正は併用せず)"}, {Px(3, 0), f.LabMssg.Text})
+        f.TxtRng_1.Text = ""
+        f.ComHeikin.PerformClick()
+        Assert.Equal("平均化：ｴﾗｰ", f.LabMssg.Text)
     End Sub
 
     <Fact>
