@@ -238,8 +238,7 @@ subP3drwBmp_Error:
 	End Sub
 	Private Sub subSaveImg(ByVal argExt As String, ByVal argPath As String)
 		argPath = argPath.Replace("\"c, Path.DirectorySeparatorChar)
-		Dim bmpw As New Bitmap(BmpWdt1, BmpHgt1, PixelFormat.Format24bppRgb)
-		bmpw.Dispose()
+		Dim bmpw As Bitmap
 		If IntSett(5) = 1 Then
 			' bmpw now refers to Pict2.Image itself, so the 150 dpi resolution set next also
 			' applies to the displayed image.
