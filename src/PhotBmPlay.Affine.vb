@@ -238,7 +238,7 @@ Partial Friend Class PhotBmPlay
         '
         For iyInU = 0 To BmpHgt2 - 1
             '
-            If iyInU - (iyInU \ 100) * 100 = 0 Then
+            If iyInU Mod 100 = 0 Then
                 System.Windows.Forms.Application.DoEvents()
                 Shape1.Width = (ShapWdth * iyInU) / BmpHgt2
                 Me.Cursor = System.Windows.Forms.Cursors.WaitCursor

@@ -135,7 +135,7 @@ L1:
 					Next haba
 					' Every 100 rows, row 0 included, messages are pumped and the Shape1 progress
 					' bar is set to the fraction done. The wait cursor is then applied again.
-					If Sjkai - (Sjkai \ 100) * 100 = 0 Then
+					If Sjkai Mod 100 = 0 Then
 						System.Windows.Forms.Application.DoEvents()
 						Me.Shape1.Width = ShapWdth * Sjkai / PhotStd.BmpHgt2
 						Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
@@ -161,7 +161,7 @@ L1:
 							Next ab1kai
 						End If
 					Next haba
-					If Sjkai - (Sjkai \ 100) * 100 = 0 Then
+					If Sjkai Mod 100 = 0 Then
 						System.Windows.Forms.Application.DoEvents()
 						Me.Shape1.Width = ShapWdth * Sjkai / PhotStd.BmpHgt2
 						Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
@@ -202,7 +202,7 @@ L1:
 								PhotStd.BmpTb2(rgbIdx + ab1kai) = Fix(nowPix + 0.5)
 							Next ab1kai
 						Next haba
-						If Sjkai - (Sjkai \ 100) * 100 = 0 Then
+						If Sjkai Mod 100 = 0 Then
 							System.Windows.Forms.Application.DoEvents()
 							Me.Shape1.Width = ShapWdth * Sjkai / PhotStd.BmpHgt2
 							Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
@@ -227,7 +227,7 @@ L1:
 								PhotStd.BmpTb2(rgbIdx + ab1kai) = Fix(nowPix + 0.5)
 							Next ab1kai
 						Next haba
-						If Sjkai - (Sjkai \ 100) * 100 = 0 Then
+						If Sjkai Mod 100 = 0 Then
 							System.Windows.Forms.Application.DoEvents()
 							Me.Shape1.Width = ShapWdth * Sjkai / PhotStd.BmpHgt2
 							Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
@@ -474,7 +474,7 @@ L0:
 				HistTb(gr, 1) = HistTb(gr, 1) + 1
 				HistTb(irgb, 2) = HistTb(irgb, 2) + 1
 			Next haba
-			If Sjkai - (Sjkai \ 100) * 100 = 0 Then
+			If Sjkai Mod 100 = 0 Then
 				System.Windows.Forms.Application.DoEvents()
 				Me.Shape1.Width = ShapWdth * Sjkai / PhotStd.BmpHgt2
 				Me.Cursor = System.Windows.Forms.Cursors.WaitCursor

@@ -51,7 +51,7 @@ Partial Class PhotBmPlay
 				Next 
 				' Every 100 rows the message loop runs and the progress bar is scaled. Example:
 				' ShapWdth 200, row 300 of 600 gives width 100.
-				If (j - (j \ 100) * 100) = 0 Then
+				If j Mod 100 = 0 Then
 					System.Windows.Forms.Application.DoEvents()
 					Shape1.Width = (ShapWdth * j) / BmpHgt1
 					Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
@@ -149,7 +149,7 @@ ErrorHandler:
 					BmpTb2((y1) * ScnHaba2 + x1 + 1) = LngTmp5
 					BmpTb2((y1) * ScnHaba2 + x1 + 2) = LngTmp6
 				Next x1
-				If (y1 - (y1 \ 100) * 100) = 0 Then
+				If y1 Mod 100 = 0 Then
 					System.Windows.Forms.Application.DoEvents()
 					Shape1.Width = (ShapWdth * y1) / BmpHgt2
 					Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
@@ -194,7 +194,7 @@ ErrorHandler:
 					BmpTb2((y1) * ScnHaba2 + x1 + 1) = LngTmp5
 					BmpTb2((y1) * ScnHaba2 + x1 + 2) = LngTmp6
 				Next x1
-				If (y1 - (y1 \ 100) * 100) = 0 Then
+				If y1 Mod 100 = 0 Then
 					System.Windows.Forms.Application.DoEvents()
 					Shape1.Width = (ShapWdth * y1) / BmpHgt2
 					Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
@@ -454,7 +454,7 @@ ErrorHandler:
 					End If
 				End If
 			Next i
-			If (j - (j \ 100) * 100) = 0 Then
+			If j Mod 100 = 0 Then
 				System.Windows.Forms.Application.DoEvents()
 				Shape1.Width = (ShapWdth * j) / BmpHgt2
 				Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
@@ -724,7 +724,7 @@ ErrorHandler:
 					End If
 				End If
 			Next i
-			If (j - (j \ 100) * 100) = 0 Then
+			If j Mod 100 = 0 Then
 				System.Windows.Forms.Application.DoEvents()
 				Shape1.Width = (ShapWdth * j) / BmpHgt2
 				Me.Cursor = System.Windows.Forms.Cursors.WaitCursor

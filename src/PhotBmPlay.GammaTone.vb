@@ -61,10 +61,9 @@ Partial Friend Class PhotBmPlay
 						PhotStd.BmpTb2(iY * PhotStd.ScnHaba2 + iX) = Fix(dX + 0.5)
 					Next iX
 				End If
-				' This equals iY Mod 100 = 0. Every 100 rows, pending UI events run and the
-				' progress label widens to ShapWdth*iY/BmpHgt2. The wait cursor is set again after
-				' DoEvents.
-				If iY - (iY \ 100) * 100 = 0 Then
+				' Every 100 rows, pending UI events run and the progress label widens to
+				' ShapWdth*iY/BmpHgt2. The wait cursor is set again after DoEvents.
+				If iY Mod 100 = 0 Then
 					System.Windows.Forms.Application.DoEvents()
 					Shape1.Width = ShapWdth * iY / PhotStd.BmpHgt2
 					Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
@@ -111,7 +110,7 @@ Partial Friend Class PhotBmPlay
 						B16Tb2(jAdd + 2) = Fix(dX + 0.5)
 					Next iX
 				End If
-				If iY - (iY \ 100) * 100 = 0 Then
+				If iY Mod 100 = 0 Then
 					System.Windows.Forms.Application.DoEvents()
 					Shape1.Width = ShapWdth * iY / PhotStd.BmpHgt2
 					Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
@@ -241,7 +240,7 @@ doErr:
 					End If
 					PhotStd.BmpTb2(iY * PhotStd.ScnHaba2 + iX) = iYnew
 				Next iX
-				If iY - (iY \ 100) * 100 = 0 Then
+				If iY Mod 100 = 0 Then
 					System.Windows.Forms.Application.DoEvents()
 					Shape1.Width = ShapWdth * iY / PhotStd.BmpHgt2
 					Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
@@ -299,7 +298,7 @@ fncFin:
 				B16Tb2(jAd + 1) = locG
 				B16Tb2(jAd + 2) = locB
 			Next iX
-			If iY - (iY \ 100) * 100 = 0 Then
+			If iY Mod 100 = 0 Then
 				System.Windows.Forms.Application.DoEvents()
 				Shape1.Width = ShapWdth * iY / PhotStd.BmpHgt2
 				Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
@@ -516,7 +515,7 @@ doErr:
 					If maxR < locR Then maxR = locR
 				End If
 			Next iX
-			If iY - (iY \ 200) * 200 = 0 Then
+			If iY Mod 200 = 0 Then
 				System.Windows.Forms.Application.DoEvents()
 				Shape1.Width = ShapWdth * iY / PhotStd.BmpHgt2
 			End If
@@ -592,7 +591,7 @@ subExt:
 				If 0 < B And B < 25500 Then B16Tb2(iXY + 1) = B16Tone(B)
 				If 0 < C And C < 25500 Then B16Tb2(iXY + 2) = B16Tone(C)
 			Next iX
-			If iY - (iY \ 100) * 100 = 0 Then
+			If iY Mod 100 = 0 Then
 				System.Windows.Forms.Application.DoEvents()
 				Shape1.Width = ShapWdth * iY / PhotStd.BmpHgt2
 				Me.Cursor = System.Windows.Forms.Cursors.WaitCursor

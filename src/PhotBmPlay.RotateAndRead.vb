@@ -63,7 +63,7 @@ Partial Friend Class PhotBmPlay
                     BmpTb2((w0 * ScnHaba2) + (i1 * 3) + 2) = mm
                 Next i1
                 '処理中表示
-                If j - (j \ 400) * 400 = 0 Then
+                If j Mod 400 = 0 Then
                     ' Every 400 rows queued window events run and the bar is set to the finished
                     ' share of ShapWdth. For example, ShapWdth 300, BmpHgt2 1200 and j 400 give
                     ' width 100. The cursor is set again because events handled in between can
@@ -102,7 +102,7 @@ Partial Friend Class PhotBmPlay
                     BmpTb2((j * ScnHaba2) + (w0 * 3) + 2) = mm
                 Next i1
                 '処理中表示
-                If j - (j \ 400) * 400 = 0 Then
+                If j Mod 400 = 0 Then
                     System.Windows.Forms.Application.DoEvents()
                     Shape1.Width = CInt((ShapWdth * j) / BmpHgt2)
                     Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
@@ -133,7 +133,7 @@ Partial Friend Class PhotBmPlay
                     BmpTb2((w0 * ScnHaba2) + (w1 * 3) + 2) = mm
                 Next i1
                 '処理中表示
-                If j - (j \ 400) * 400 = 0 Then
+                If j Mod 400 = 0 Then
                     System.Windows.Forms.Application.DoEvents()
                     Shape1.Width = CInt((ShapWdth * j) / BmpHgt2)
                     Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
@@ -159,7 +159,7 @@ Partial Friend Class PhotBmPlay
                     BmpTb2((j * ScnHaba2) + (w1 * 3) + 2) = mm
                 Next i1
                 '処理中表示
-                If j - (j \ 400) * 400 = 0 Then
+                If j Mod 400 = 0 Then
                     System.Windows.Forms.Application.DoEvents()
                     Shape1.Width = CInt((ShapWdth * j) / BmpHgt2)
                     Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
@@ -186,7 +186,7 @@ Partial Friend Class PhotBmPlay
                     BmpTb2((w0 * ScnHaba2) + (i1 * 3) + 2) = mm
                 Next i1
                 '処理中表示
-                If j - (j \ 400) * 400 = 0 Then
+                If j Mod 400 = 0 Then
                     System.Windows.Forms.Application.DoEvents()
                     Shape1.Width = CInt((ShapWdth * j) / BmpHgt2)
                     Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
@@ -713,7 +713,7 @@ ErrHnd:
                 B16Tb2(aa + 2) = BmpTb2(aa + 2) * 100
             Next jj
             ' The bar is updated every 100 rows.
-            If bb - (bb \ 100) * 100 = 0 Then
+            If bb Mod 100 = 0 Then
                 System.Windows.Forms.Application.DoEvents()
                 Shape1.Width = CInt((ShapWdth * bb) / BmpHgt2)
                 Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
@@ -746,7 +746,7 @@ ErrHnd:
                 BmpTb2(aa + 1) = mm
                 BmpTb2(aa + 2) = kk
             Next jj
-            If bb - (bb \ 100) * 100 = 0 Then
+            If bb Mod 100 = 0 Then
                 System.Windows.Forms.Application.DoEvents()
                 Shape1.Width = CInt((ShapWdth * bb) / BmpHgt2)
                 Me.Cursor = System.Windows.Forms.Cursors.WaitCursor

@@ -131,7 +131,7 @@ Partial Friend Class PhotBmPlay
 				End If
 			Next j
 			' The progress bar is only updated every 50 rows.
-			If i - CInt(i \ 50) * 50 = 0 Then
+			If i Mod 50 = 0 Then
 				Shape1.Width = CInt((ShapWdth * i) / jsiz)
 			End If
 		Next i
@@ -364,7 +364,7 @@ subP3drwBmp_Error:
 			BmpWdt2 = CInt(BmpWdtw * argFacX) : BmpHgt2 = BmpHgtw
 			Call subPutB2pre() : ReDim BmpTb2(ScnHaba2 * BmpHgt2 - 1)
 			For iyt = 0 To BmpHgt2 - 1
-				If iyt - CInt(iyt \ 100) * 100 = 0 Then 'M.100=0  '
+				If iyt Mod 100 = 0 Then 'M.100=0  '
 					System.Windows.Forms.Application.DoEvents()
 					Shape1.Width = CInt((ShapWdth * iyt) / BmpHgt2)
 					Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
@@ -397,7 +397,7 @@ subP3drwBmp_Error:
 			' For vertical stretching, columns are the outer loop, so the progress bar follows
 			' columns.
 			For ixt = 0 To BmpWdt2 - 1
-				If ixt - CInt(ixt \ 100) * 100 = 0 Then 'M.100=0  '
+				If ixt Mod 100 = 0 Then 'M.100=0  '
 					System.Windows.Forms.Application.DoEvents()
 					Shape1.Width = CInt((ShapWdth * ixt) / BmpWdt2)
 					Me.Cursor = System.Windows.Forms.Cursors.WaitCursor

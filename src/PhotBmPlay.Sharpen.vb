@@ -259,7 +259,7 @@ L0:
 				BmpTb2(iy * ScnHaba2 + xw) = Fix(Vlu2 + 0.5)
 			Next 
 			''       50線ごとに進行状況を表示する
-			If iy - (iy \ 50) * 50 = 0 Then
+			If iy Mod 50 = 0 Then
 				System.Windows.Forms.Application.DoEvents()
 				Shape1.Width = (ShapWdth * iy) / BmpHgt2
 				Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
@@ -368,7 +368,7 @@ L0:
 				BmpTb2(iy * ScnHaba2 + xw) = Fix(Vlu2 + 0.5)
 			Next 
 			''       50線ごとに進行状況を表示する
-			If iy - (iy \ 50) * 50 = 0 Then
+			If iy Mod 50 = 0 Then
 				System.Windows.Forms.Application.DoEvents()
 				Shape1.Width = (ShapWdth * iy) / BmpHgt2
 				Me.Cursor = System.Windows.Forms.Cursors.WaitCursor

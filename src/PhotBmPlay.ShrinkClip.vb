@@ -295,7 +295,7 @@ LabErr1:
 			YgetSta3 = YgetEnd3
 			YgetSta = YgetEnd
 			' Every 100 rows, lets the form repaint and advances the progress bar Shape1.
-			If J - (J \ 100) * 100 = 0 Then
+			If J Mod 100 = 0 Then
 				System.Windows.Forms.Application.DoEvents()
 				Shape1.Width = CInt(J / BmpHgt2 * ShapWdth)
                 Me.Cursor = System.Windows.Forms.Cursors.WaitCursor

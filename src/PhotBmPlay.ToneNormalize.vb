@@ -67,7 +67,7 @@ Partial Friend Class PhotBmPlay
 			' Every 100 rows the UI is pumped and the bar is set to ShapWdth * CurY / BmpHgt2, for
 			' example 300 * 500 / 1000 = 150. DoEvents lets other form events run in the middle of
 			' the loop.
-			If CurY - (CurY \ 100) * 100 = 0 Then
+			If CurY Mod 100 = 0 Then
 				System.Windows.Forms.Application.DoEvents()
 				Shape1.Width = ((ShapWdth * CurY) / PhotStd.BmpHgt2)
 				Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
@@ -89,7 +89,7 @@ Partial Friend Class PhotBmPlay
 					PhotStd.BmpTb2((CurY * PhotStd.ScnHaba2) + CurX + 1) = Fix(PhotStd.TonCrv0(PhotStd.BmpTb2((CurY * PhotStd.ScnHaba2) + CurX + 1)) + 0.5)
 					PhotStd.BmpTb2((CurY * PhotStd.ScnHaba2) + CurX) = Fix(PhotStd.TonCrv0(PhotStd.BmpTb2((CurY * PhotStd.ScnHaba2) + CurX)) + 0.5)
 				Next CurX
-				If CurY - (CurY \ 100) * 100 = 0 Then
+				If CurY Mod 100 = 0 Then
 					Shape1.Width = ((ShapWdth * CurY) / PhotStd.BmpHgt2)
 					System.Windows.Forms.Application.DoEvents()
 					Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
@@ -102,7 +102,7 @@ Partial Friend Class PhotBmPlay
 					PhotStd.BmpTb2((CurY * PhotStd.ScnHaba2) + CurX + 1) = Fix(PhotStd.TonCrv2(PhotStd.BmpTb2((CurY * PhotStd.ScnHaba2) + CurX + 1)) + 0.5)
 					PhotStd.BmpTb2((CurY * PhotStd.ScnHaba2) + CurX) = Fix(PhotStd.TonCrv3(PhotStd.BmpTb2((CurY * PhotStd.ScnHaba2) + CurX)) + 0.5)
 				Next CurX
-				If CurY - (CurY \ 100) * 100 = 0 Then
+				If CurY Mod 100 = 0 Then
 					Shape1.Width = ((ShapWdth * CurY) / PhotStd.BmpHgt2)
 					System.Windows.Forms.Application.DoEvents()
 					Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
@@ -184,7 +184,7 @@ Partial Friend Class PhotBmPlay
 					HistTb(G, 1) = HistTb(G, 1) + 1
 					HistTb(B, 2) = HistTb(B, 2) + 1
 				Next XPos
-				If CurY - (CurY \ 100) * 100 = 0 Then
+				If CurY Mod 100 = 0 Then
 					System.Windows.Forms.Application.DoEvents()
 					Shape1.Width = ((ShapWdth * CurY) / PhotStd.BmpHgt2)
 					Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
@@ -394,7 +394,7 @@ ErrHand:
 					End If
 				End If
 			Next XPos
-			If CurY - (CurY \ 100) * 100 = 0 Then
+			If CurY Mod 100 = 0 Then
 				System.Windows.Forms.Application.DoEvents()
 				Shape1.Width = ((ShapWdth * CurY) / PhotStd.BmpHgt2)
 				Me.Cursor = System.Windows.Forms.Cursors.WaitCursor

@@ -304,7 +304,7 @@ ErrHnd:
                 End If
                 ' Every 100th row the UI is pumped and the bar is set to the fraction done. For
                 ' example, row 300 of 1200 gives a quarter of ShapWdth.
-                If vLoop - (vLoop \ 100) * 100 = 0 Then
+                If vLoop Mod 100 = 0 Then
                     System.Windows.Forms.Application.DoEvents()
                     Shape1.Width = (vLoop / BmpHgt2) * ShapWdth
                     Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
@@ -365,7 +365,7 @@ ErrHnd:
                     Next uLoop
                 End If
                 '- 経過バーの表示
-                If vLoop - (vLoop \ 100) * 100 = 0 Then
+                If vLoop Mod 100 = 0 Then
                     System.Windows.Forms.Application.DoEvents()
                     Shape1.Width = (vLoop / BmpHgt2) * ShapWdth
                     Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
@@ -550,7 +550,7 @@ err_:
                             End If
                         End If
                     Next uLoop
-                    If vLoop - (vLoop \ 100) * 100 = 0 Then
+                    If vLoop Mod 100 = 0 Then
                         System.Windows.Forms.Application.DoEvents()
                         Shape1.Width = (vLoop / BmpHgt2) * ShapWdth
                         Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
@@ -611,7 +611,7 @@ err_:
                             B16Tb2(ABSpntr) = Fix(TmpVal4 + 0.5)
                         End If
                     Next uLoop
-                    If vLoop - (vLoop \ 100) * 100 = 0 Then
+                    If vLoop Mod 100 = 0 Then
                         System.Windows.Forms.Application.DoEvents()
                         Shape1.Width = (vLoop / BmpHgt2) * ShapWdth
                         Me.Cursor = System.Windows.Forms.Cursors.WaitCursor

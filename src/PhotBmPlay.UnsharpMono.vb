@@ -185,7 +185,7 @@ Partial Friend Class PhotBmPlay
 			' Every 100 rows the UI processes messages and the progress bar grows. For example,
 			' ShapWdth 200 at row 300 of 600 gives a width of 100. The wait cursor is set again
 			' after DoEvents.
-			If Trow - (Trow \ 100) * 100 = 0 Then
+			If Trow Mod 100 = 0 Then
 				System.Windows.Forms.Application.DoEvents()
 				Shape1.Width = CInt(ShapWdth * Trow / BmpHgt2)
 				Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
@@ -310,7 +310,7 @@ Partial Friend Class PhotBmPlay
 				
 			Next j
 			
-			If Trow - (Trow \ 100) * 100 = 0 Then
+			If Trow Mod 100 = 0 Then
 				System.Windows.Forms.Application.DoEvents()
 				Shape1.Width = CInt(ShapWdth * Trow / BmpHgt2)
 				Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
@@ -352,7 +352,7 @@ Partial Friend Class PhotBmPlay
                 BmpTb2(i0 + 2) = CByte(Colr1)
 
             Next
-            If i2 - (i2 \ 100) * 100 = 0 Then
+            If i2 Mod 100 = 0 Then
                 System.Windows.Forms.Application.DoEvents()
                 Shape1.Width = CInt(i2 / BmpHgt2 * ShapWdth)
                 Me.Cursor = System.Windows.Forms.Cursors.WaitCursor

@@ -1328,7 +1328,7 @@ lastof3:
 					TotCnt = TotCnt + 1
 					' Re-correct the preview on every 5th accepted move; MouseUp applies the final
 					' curve.
-					If TotCnt - (TotCnt \ 5) * 5 = 0 Then subGazoHose()
+					If TotCnt Mod 5 = 0 Then subGazoHose()
 				End If
 			End If
 		End If
