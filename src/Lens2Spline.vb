@@ -599,7 +599,7 @@ Friend Class Lens2Spline
         Dim Xk, Yk As Integer
 
         Cursor = System.Windows.Forms.Cursors.Cross
-        If Button = 1 Then
+        If Button = VB6.MouseButtonConstants.LeftButton Then
             '	Kmove に対応する束縛点の座標を変更
             If Kmove = 0 Then Exit Sub
 

@@ -136,8 +136,7 @@ Partial Friend Class PhotBmPlay
         Else
             SagyoMei = vbCrLf & "Afin変形：上下左右の辺長確認：実行OK？"
         End If
-        ' 4 and 7 match the MsgBox Yes/No style and the No result.
-        If 7 = funMsgBox(SagyoMei, 4) Then
+        If funMsgBox(SagyoMei, MsgBoxStyle.YesNo) = MsgBoxResult.No Then
             drawP3Print("Afin変形：中止した。", &H202020, -1, -1)
             Exit Sub
         End If

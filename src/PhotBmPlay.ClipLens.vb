@@ -345,8 +345,7 @@ ProcErrCGra:
 
 		'** 実行するか否か
 		Dim str As String = "歪曲補正：実行します。OKか？"
-		' 7 is the No result.
-		If funMsgBox(vbCrLf & str, 4) = 7 Then
+		If funMsgBox(vbCrLf & str, MsgBoxStyle.YesNo) = MsgBoxResult.No Then
 			LabMssg.Text = "歪曲補正：中止した。" : Exit Sub
 		End If
 

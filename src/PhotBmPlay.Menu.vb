@@ -89,7 +89,7 @@ Partial Class PhotBmPlay
                         , &H202020 + 128, -1, -1)
             End If
             '▲以上現在Dir
-            Call funMsgBox("PhotBmPlay(画像補正) byVB2005" & vbCrLf & "(rgbToneCurve,Waikyoku_Hosei)" & vbCrLf & "(C) 2010 Taro Example (2010.06版)", 0)
+            Call funMsgBox("PhotBmPlay(画像補正) byVB2005" & vbCrLf & "(rgbToneCurve,Waikyoku_Hosei)" & vbCrLf & "(C) 2010 Taro Example (2010.06版)", MsgBoxStyle.OkOnly)
 
         ElseIf lsIdx = 4 Then
             sTmp = "in  " & Pict1Fnam & vbCrLf
@@ -259,7 +259,7 @@ Partial Class PhotBmPlay
                 Me.Cursor = Cursors.Default
                 If 0 < Me.ReNewCnt Then
                     If funMsgBox("画像必要ならSaveの事（更新 " & Me.ReNewCnt.ToString & "回）" _
-                     & vbCrLf & "（読込/Saveのとき：更新回数ｸﾘｱ）" & vbCrLf & "画像消去 ── YES か？", 4) = MsgBoxResult.No Then
+                     & vbCrLf & "（読込/Saveのとき：更新回数ｸﾘｱ）" & vbCrLf & "画像消去 ── YES か？", MsgBoxStyle.YesNo) = MsgBoxResult.No Then
                         Me.LabMssg.Text = "画像消去：キャンセル"
                         Exit Sub
                     End If

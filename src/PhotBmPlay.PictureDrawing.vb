@@ -1,5 +1,6 @@
 Option Strict Off
 Option Explicit On
+Imports Microsoft.VisualBasic.Compatibility
 Partial Friend Class PhotBmPlay
 	Inherits System.Windows.Forms.Form
 	
@@ -40,7 +41,7 @@ Partial Friend Class PhotBmPlay
 		If AfinBFlg = 1 And PhotStd.StdSett.Substring(6, 1) = "1" Then
 			Cursor = System.Windows.Forms.Cursors.Cross
 			
-			If Button = 1 Then
+			If Button = VB6.MouseButtonConstants.LeftButton Then
 				lx1 = CInt(System.Math.Sqrt(CDbl((AfinPnt(0, 0) - xn) * (AfinPnt(0, 0) - xn) + (AfinPnt(1, 0) - yn) * (AfinPnt(1, 0) - yn))))
 				lx2 = CInt(System.Math.Sqrt(CDbl((AfinPnt(0, 1) - xn) * (AfinPnt(0, 1) - xn) + (AfinPnt(1, 1) - yn) * (AfinPnt(1, 1) - yn))))
 				lx3 = CInt(System.Math.Sqrt(CDbl((AfinPnt(0, 2) - xn) * (AfinPnt(0, 2) - xn) + (AfinPnt(1, 2) - yn) * (AfinPnt(1, 2) - yn))))
@@ -110,7 +111,7 @@ Partial Friend Class PhotBmPlay
 		Else
 			If KClipFlg = 1 Then
 				
-				If Button = 1 Then
+				If Button = VB6.MouseButtonConstants.LeftButton Then
 					' ClipPnt(0,0) and (0,1) are the left and right x, and (1,0) and (1,1) the top
 					' and bottom y. The nearest of the four is always picked, however far away it
 					' is.
@@ -141,14 +142,14 @@ Partial Friend Class PhotBmPlay
 						Cursor = System.Windows.Forms.Cursors.SizeNS
 					End If
 					
-				ElseIf Button = 2 Then
+				ElseIf Button = VB6.MouseButtonConstants.RightButton Then
 					subDspWaku()
 					KClipFlg = 0
 					LabMssg.Text = "クリップ位置を解除した。"
 					Call subComEnab("clip", True)
 				End If
 				
-			ElseIf Button = 1 Then
+			ElseIf Button = VB6.MouseButtonConstants.LeftButton Then
 				ListBox1.Visible = False
 				If Pict2.Image IsNot Nothing Then
 					PicSx2 = CInt(X)
@@ -226,7 +227,7 @@ Partial Friend Class PhotBmPlay
 				Cursor = System.Windows.Forms.Cursors.Cross
 			End If
 			
-		ElseIf Button = 1 And KClipFlg = 1 Then
+		ElseIf Button = VB6.MouseButtonConstants.LeftButton And KClipFlg = 1 Then
 			' subDspWaku runs before and after the edge moves, as a pair.
 			subDspWaku()
 			If P2hantei = 1 Then
@@ -261,7 +262,7 @@ Partial Friend Class PhotBmPlay
 			ElseIf Button = 0 Then
 				PicSx2 = CInt(X)
 				PicSy2 = CInt(Y)
-			ElseIf Button = 1 Then
+			ElseIf Button = VB6.MouseButtonConstants.LeftButton Then
 				' X is measured relative to Pict2 itself. Moving the box by X - PicSx2 keeps the
 				' grabbed point under the pointer, so PicSx2 is not updated while dragging.
 				Pict2.Left = CInt(Pict2.Left + X - PicSx2)
@@ -289,7 +290,7 @@ Partial Friend Class PhotBmPlay
 		
 		Dim Pn3X, Pn3Ysw As Integer
 		
-		If Button = 1 And AfinBFlg = 1 Then
+		If Button = VB6.MouseButtonConstants.LeftButton And AfinBFlg = 1 Then
 			P3Zone = -1
 			' Corner zones lie within 66 px of the panel edges. A press in the middle band, or
 			' top-centre, leaves P3Zone at -1, which drags the top edge. Bottom-centre gives 9.
@@ -335,7 +336,7 @@ Partial Friend Class PhotBmPlay
 		
 		Cursor = System.Windows.Forms.Cursors.Cross
 		
-		If Button = 1 And AfinBFlg = 1 Then
+		If Button = VB6.MouseButtonConstants.LeftButton And AfinBFlg = 1 Then
 			Dim wm, hm As Single
 			Dim lx1, ly1, L1 As Single
 			Dim lx2, ly2, L2 As Single
@@ -458,8 +459,8 @@ Partial Friend Class PhotBmPlay
 
 		Dim Form2 As New mBoxFrm
 		wwk = ""
-		' argLng=0 shows an OK-only box, and any other value shows Yes/No.
-		If argLng = 0 Then
+		' OkOnly shows one OK button, and any other style shows Yes/No.
+		If argLng = MsgBoxStyle.OkOnly Then
 			Form2.ComYes.Visible = False
 			Form2.ComNO.Text = "OK"
 		Else

@@ -167,12 +167,12 @@ Partial Friend Class PhotBmPlay
 		If IntSett(8) = 1 Then 'ユーザー設定のため
 			If sak2 <> "bmp" And sak2 <> "tif" Then
 				sak2 = "bmp" : TxtBmpFnam.Text = sak1 & sak2
-				Call funMsgBox("bmp/tif 以外で画像保存するとき、" & vbCrLf & vbCrLf & "bmpになります。", 0)
+				Call funMsgBox("bmp/tif 以外で画像保存するとき、" & vbCrLf & vbCrLf & "bmpになります。", MsgBoxStyle.OkOnly)
 			End If
 		Else
 			If sak2 <> "bmp" And sak2 <> "tif" And sak2 <> "jpg" Then
 				sak2 = "bmp" : TxtBmpFnam.Text = sak1 & sak2
-				Call funMsgBox("bmp/tif/jpg 以外で画像保存するとき、" & vbCrLf & vbCrLf & "bmpになります。", 0)
+				Call funMsgBox("bmp/tif/jpg 以外で画像保存するとき、" & vbCrLf & vbCrLf & "bmpになります。", MsgBoxStyle.OkOnly)
 			End If
 		End If
 		sak1 = sak1 & sak2
@@ -193,7 +193,7 @@ Partial Friend Class PhotBmPlay
 				& "書込ﾌｧｲﾙ名 ： " & sak1 & vbCrLf _
 				& "（ 読込時 ： " & pic1fn & " ）"
 			End If
-			If funMsgBox(sak4, 4) = vbYes Then
+			If funMsgBox(sak4, MsgBoxStyle.YesNo) = vbYes Then
 				System.IO.File.Delete(sak3) : subSaveImg(sak2, sak3)
 				LabMssg.Text = LabMssg.Text & "Save(rePlace)した。" & vbCrLf & sak3 : Pict2Fnam = sak3
 				ReNewCnt = 0 : LabUpdCnt.Text = ""
@@ -320,7 +320,7 @@ subP3drwBmp_Error:
 			LabMssg.Text = "縦横とも1.0の場合、無処理" : Exit Sub
 		End If
 		If xfac > yfac Then sak2 = "横拡大：実行OKか？" Else sak2 = "縦拡大：実行OKか？"
-		If funMsgBox(vbCrLf & sak2, 4) = vbNo Then
+		If funMsgBox(vbCrLf & sak2, MsgBoxStyle.YesNo) = vbNo Then
 			LabMssg.Text = "縦か横の拡大：中止した。" : Exit Sub
 		End If
 		Me.Cursor = System.Windows.Forms.Cursors.WaitCursor

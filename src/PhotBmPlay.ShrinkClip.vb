@@ -130,7 +130,7 @@ Partial Friend Class PhotBmPlay
 			RedRitu = RedRitu * 100 '%表示用
 			MsgTxt = "縮小後(W.H) ：（" + IsikSyukNew.ToString + "×" + JsikSyukNew.ToString() + "） " + Format(RedRitu, "0.0") + "％、OKか？"
 
-			If CDbl(funMsgBox("" & vbCrLf & MsgTxt, vbYesNo)) = MsgBoxResult.No Then
+			If funMsgBox("" & vbCrLf & MsgTxt, vbYesNo) = MsgBoxResult.No Then
 				LabMssg.Text = "縮小をｷｬﾝｾﾙした。"
 				Exit Sub
 			End If

@@ -520,17 +520,14 @@ Wait_fi9:
 	End Function
 	Private Sub PhotBmPlay_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
 		Dim Msg_MsgBox As String
-		Dim Mstyle As Integer
 		If SagyoChu = 1 Then
 			e.Cancel = True
 			MsgBox("作業中(appl.busy)：終了ﾘｸｴｽﾄをCancel．" & vbCrLf & vbCrLf & "busy不明の時：ﾌﾟﾙﾀﾞｳﾝMenue(reset busy)")
 		Else
 			If ReNewCnt > 0 And PhotStd.BmpWdt2 > 0 Then
 				Msg_MsgBox = vbCrLf & "画像更新あり：保存せず、終了して良いか？"
-				Mstyle = 4
-				' Style 4 is Yes/No, and 7 is No. Answering No cancels the close and keeps the
-				' unsaved image.
-				If funMsgBox(Msg_MsgBox, Mstyle) = 7 Then
+				' Answering No cancels the close and keeps the unsaved image.
+				If funMsgBox(Msg_MsgBox, MsgBoxStyle.YesNo) = MsgBoxResult.No Then
 					e.Cancel = True
 					Call drawP3Clear()
 					LabMssg.Text = ""

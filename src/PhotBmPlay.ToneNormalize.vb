@@ -139,7 +139,7 @@ Partial Friend Class PhotBmPlay
 
 	Private Sub ComNormal_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles ComNormal.Click
 
-		Dim TITL As String : Dim STYL As Integer
+		Dim TITL As String
 
 		If PhotStd.BmpHgt2 < 4 Then
 			LabMssg.Text = "nop"
@@ -148,9 +148,8 @@ Partial Friend Class PhotBmPlay
 
 		If B16Kakcho = 1 Then
 			TITL = "この処理で、" & vbCrLf & "(16bit)拡張数値はLimitされる：OK？"
-			STYL = 4
-			' A reply of 7 cancels before any undo snapshot or pixel change.
-			If funMsgBox(TITL, STYL) = 7 Then LabMssg.Text = "(16bit)平準化：Cancelした" : Exit Sub
+			' A No cancels before any undo snapshot or pixel change.
+			If funMsgBox(TITL, MsgBoxStyle.YesNo) = MsgBoxResult.No Then LabMssg.Text = "(16bit)平準化：Cancelした" : Exit Sub
 		End If
 
 		subBokash()

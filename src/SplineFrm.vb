@@ -1303,7 +1303,7 @@ lastof3:
 		xx = X - 2
 		yy = 257 - Y
 		LabZahyo.Text = "X" & CStr(xx) & " " & "Y" & CStr(yy)
-		If Button = 1 Then
+		If Button = VB6.MouseButtonConstants.LeftButton Then
 			Dim iretc As Integer
 			iretc = funP3OutMov(Button, xx, yy)
 			If iretc = 1 Then Exit Sub
@@ -1338,7 +1338,7 @@ lastof3:
 		Dim Shift As Short = System.Windows.Forms.Control.ModifierKeys \ &H10000
 		Dim X As Single = eventArgs.X
 		Dim Y As Single = eventArgs.Y
-		If Button = 1 Then
+		If Button = VB6.MouseButtonConstants.LeftButton Then
 			If 0 < Kmove Then
 				subGazoHose()
 			End If

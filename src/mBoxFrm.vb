@@ -10,15 +10,15 @@ Friend Class mBoxFrm
     Public InpText As String '入力された値が返る
 
     Private Sub ComNO_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles ComNO.Click
-        ' Kept as text "7" or "6", the MsgBoxResult No and Yes values.
-        mjYesNo = 7
+        ' Kept as the number of the MsgBoxResult, in text.
+        mjYesNo = MsgBoxResult.No
         Me.Close()
 
     End Sub
 
     Private Sub ComYes_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles ComYes.Click
 
-        mjYesNo = 6
+        mjYesNo = MsgBoxResult.Yes
         ' InpText changes only on Yes; otherwise the caller's value stays.
         If InpAri = 1 Then
             InpText = TextBox1.Text
@@ -43,8 +43,8 @@ Friend Class mBoxFrm
         Me.Top = 360
         Me.Width = 280
         Me.Height = 112
-        ' Defaults to "7" (No), so closing without a button press reads as No.
-        mjYesNo = 7
+        ' Defaults to No, so closing without a button press reads as No.
+        mjYesNo = MsgBoxResult.No
         If InpAri = 1 Then
             TextBox1.Text = InpText
             Me.Height = 152
