@@ -29,14 +29,14 @@ Friend Class FileSel
 		Text1.Text = ""
 		Combo1.Text = "*.*"
 		Combo1.Items.Clear()
-		Combo1.Items.Add((Combo1.Text))
+		Combo1.Items.Add(Combo1.Text)
 		If FexCnt >= 1 And FexCnt <= 10 Then
 			For intLoop = 1 To FexCnt
 				' FexStr holds fixed 5-character slots; with FexCnt=2 the second slot is
 				' characters 6 to 10.
 				Fext = Mid(FexStr, (intLoop - 1) * 5 + 1, 5)
 				If Mid(Fext, 3, 1) <> "*" Then
-					Combo1.Items.Add((Fext))
+					Combo1.Items.Add(Fext)
 				End If
 			Next 
 			' The last slot becomes the active filter even if it was not added to the list.
@@ -100,11 +100,11 @@ L0:
 		End If
 		filLIST.Pattern = Fext
 		For intLoop = 1 To Combo1.Items.Count
-			If Combo1.Text = (Microsoft.VisualBasic.Compatibility.VB6.Support.GetItemString(Combo1, intLoop - 1)) Then
+			If Combo1.Text = Microsoft.VisualBasic.Compatibility.VB6.Support.GetItemString(Combo1, intLoop - 1) Then
 				Exit Sub
 			End If
 		Next 
-		Combo1.Items.Add((Combo1.Text))
+		Combo1.Items.Add(Combo1.Text)
 	End Sub
 	
 	Private Sub filLIST_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles filLIST.SelectedIndexChanged

@@ -402,28 +402,28 @@ Friend Class Lens2Spline
 
 	Private Sub subP3waku()
 		' P3-over-laying waku
-		drawP3DrwLin(CInt(&HC0C0C0), 1, 2S, 257, 385S, 257)
-		drawP3DrwLin(CInt(&HC0C0C0), 1, 385S, 257, 385S, 2)
-		drawP3DrwLin(CInt(&HC0C0C0), 1, 385S, 2, 2S, 2)
-		drawP3DrwLin(CInt(&HC0C0C0), 1, 2S, 2, 2S, 257)
-		drawP3DrwLin(CInt(&HC0C0C0), 1, 2S, 33, 385S, 33)
-		drawP3DrwLin(CInt(&HC0C0C0), 1, 2S, 65, 385S, 65)
-		drawP3DrwLin(CInt(&HC0C0C0), 1, 2S, 97, 385S, 97)
-		drawP3DrwLin(CInt(&HC0C0C0), 1, 2S, 129, 385S, 129)
-		drawP3DrwLin(CInt(&HC0C0C0), 1, 2S, 161, 385S, 161)
-		drawP3DrwLin(CInt(&HC0C0C0), 1, 2S, 193, 385S, 193)
-		drawP3DrwLin(CInt(&HC0C0C0), 1, 2S, 225, 385S, 225)
-		drawP3DrwLin(CInt(&HC0C0C0), 1, 33S, 2, 33S, 257)
-		drawP3DrwLin(CInt(&HC0C0C0), 1, 65S, 2, 65S, 257)
-		drawP3DrwLin(CInt(&HC0C0C0), 1, 97S, 2, 97S, 257)
-		drawP3DrwLin(CInt(&HC0C0C0), 1, 129S, 2, 129S, 257)
-		drawP3DrwLin(CInt(&HC0C0C0), 1, 161S, 2, 161S, 257)
-		drawP3DrwLin(CInt(&HC0C0C0), 1, 193S, 2, 193S, 257)
-		drawP3DrwLin(CInt(&HC0C0C0), 1, 225S, 2, 225S, 257)
-		drawP3DrwLin(CInt(&HC0C0C0), 1, 257S, 2, 257S, 257)
-		drawP3DrwLin(CInt(&HC0C0C0), 1, 289S, 2, 289S, 257)
-		drawP3DrwLin(CInt(&HC0C0C0), 1, 321S, 2, 321S, 257)
-		drawP3DrwLin(CInt(&HC0C0C0), 1, 353S, 2, 353S, 257)
+		drawP3DrwLin(&HC0C0C0, 1, 2S, 257, 385S, 257)
+		drawP3DrwLin(&HC0C0C0, 1, 385S, 257, 385S, 2)
+		drawP3DrwLin(&HC0C0C0, 1, 385S, 2, 2S, 2)
+		drawP3DrwLin(&HC0C0C0, 1, 2S, 2, 2S, 257)
+		drawP3DrwLin(&HC0C0C0, 1, 2S, 33, 385S, 33)
+		drawP3DrwLin(&HC0C0C0, 1, 2S, 65, 385S, 65)
+		drawP3DrwLin(&HC0C0C0, 1, 2S, 97, 385S, 97)
+		drawP3DrwLin(&HC0C0C0, 1, 2S, 129, 385S, 129)
+		drawP3DrwLin(&HC0C0C0, 1, 2S, 161, 385S, 161)
+		drawP3DrwLin(&HC0C0C0, 1, 2S, 193, 385S, 193)
+		drawP3DrwLin(&HC0C0C0, 1, 2S, 225, 385S, 225)
+		drawP3DrwLin(&HC0C0C0, 1, 33S, 2, 33S, 257)
+		drawP3DrwLin(&HC0C0C0, 1, 65S, 2, 65S, 257)
+		drawP3DrwLin(&HC0C0C0, 1, 97S, 2, 97S, 257)
+		drawP3DrwLin(&HC0C0C0, 1, 129S, 2, 129S, 257)
+		drawP3DrwLin(&HC0C0C0, 1, 161S, 2, 161S, 257)
+		drawP3DrwLin(&HC0C0C0, 1, 193S, 2, 193S, 257)
+		drawP3DrwLin(&HC0C0C0, 1, 225S, 2, 225S, 257)
+		drawP3DrwLin(&HC0C0C0, 1, 257S, 2, 257S, 257)
+		drawP3DrwLin(&HC0C0C0, 1, 289S, 2, 289S, 257)
+		drawP3DrwLin(&HC0C0C0, 1, 321S, 2, 321S, 257)
+		drawP3DrwLin(&HC0C0C0, 1, 353S, 2, 353S, 257)
 	End Sub
 
 
@@ -662,7 +662,7 @@ Friend Class Lens2Spline
         If Percen > 6 Then Percen = 6
 
         ' Stored as a fraction: 2.5 becomes 0.025.
-        PhotBmPlay.WaiRit2 = CSng((Percen) / 100)
+        PhotBmPlay.WaiRit2 = CSng(Percen / 100)
         '	  WaiRit2: PhotBmPlay内、Public
 
         Nsokwai = 1

@@ -438,9 +438,9 @@ errhand:
         LabichR(1) = 256 : LabichR(2) = 256 : LabichR(3) = 256 : LabichR(4) = 256 : LabichR(5) = 256 : LabichR(6) = 256
         LabichLold(1) = 4 : LabichLold(2) = 4 : LabichLold(3) = 4 : LabichLold(4) = 4 : LabichLold(5) = 4 : LabichLold(6) = 4
         LabichRold(1) = 256 : LabichRold(2) = 256 : LabichRold(3) = 256 : LabichRold(4) = 256 : LabichRold(5) = 256 : LabichRold(6) = 256
-        TxtRng_1.Text = CStr(0) : TxtRng_2.Text = CStr(255)
-        TxtRng_3.Text = CStr(0) : TxtRng_4.Text = CStr(255)
-        TxtRng_5.Text = CStr(0) : TxtRng_6.Text = CStr(255)
+        TxtRng_1.Text = "0" : TxtRng_2.Text = "255"
+        TxtRng_3.Text = "0" : TxtRng_4.Text = "255"
+        TxtRng_5.Text = "0" : TxtRng_6.Text = "255"
         HoseShta = 0
         LabHosei.Visible = False
 

@@ -351,9 +351,9 @@ Partial Friend Class PhotBmPlay
         SagyoChu = 0
         TextSyuk.Text = BmpWdt2.ToString
         TextSyuk2.Text = BmpHgt2.ToString
-        drawP3Print("この後,シャープ化する方が良い。(参考)", CInt(&H2020A0), -1, -1)
-        drawP3Print("デジカメ原画:2pix,50-100％ｱﾝｼｬｰﾌﾟﾏｽｸ", CInt(&H2020A0), -1, -1)
-        drawP3Print("縮小済み画像:1pix,40- 80％ｱﾝｼｬｰﾌﾟﾏｽｸ", CInt(&H2020A0), -1, -1)
+        drawP3Print("この後,シャープ化する方が良い。(参考)", &H2020A0, -1, -1)
+        drawP3Print("デジカメ原画:2pix,50-100％ｱﾝｼｬｰﾌﾟﾏｽｸ", &H2020A0, -1, -1)
+        drawP3Print("縮小済み画像:1pix,40- 80％ｱﾝｼｬｰﾌﾟﾏｽｸ", &H2020A0, -1, -1)
         '
     End Sub
     ''' <summary>
@@ -620,14 +620,14 @@ ErrHnd:
             ' or an earlier frame are reused. Defaults sit 12 display pixels (12*HyojBnbo image
             ' pixels) inside each edge, and the Single values are converted to Integer on store.
             If AfinPnt(0, 0) = 0 Then
-                AfinPnt(0, 0) = CType(12.0! * HyojBnbo, Single)
-                AfinPnt(1, 0) = CType(12.0! * HyojBnbo, Single)
-                AfinPnt(0, 1) = CType(BmpWdt2 - 12.0! * HyojBnbo, Single)
-                AfinPnt(1, 1) = CType(12.0! * HyojBnbo, Single)
-                AfinPnt(0, 2) = CType(BmpWdt2 - 12.0! * HyojBnbo, Single)
-                AfinPnt(1, 2) = CType(BmpHgt2 - 12.0! * HyojBnbo, Single)
-                AfinPnt(0, 3) = CType(12.0! * HyojBnbo, Single)
-                AfinPnt(1, 3) = CType(BmpHgt2 - 12.0! * HyojBnbo, Single)
+                AfinPnt(0, 0) = 12.0! * HyojBnbo
+                AfinPnt(1, 0) = 12.0! * HyojBnbo
+                AfinPnt(0, 1) = BmpWdt2 - 12.0! * HyojBnbo
+                AfinPnt(1, 1) = 12.0! * HyojBnbo
+                AfinPnt(0, 2) = BmpWdt2 - 12.0! * HyojBnbo
+                AfinPnt(1, 2) = BmpHgt2 - 12.0! * HyojBnbo
+                AfinPnt(0, 3) = 12.0! * HyojBnbo
+                AfinPnt(1, 3) = BmpHgt2 - 12.0! * HyojBnbo
             End If
             '
             subDsp4kaku()
@@ -754,8 +754,8 @@ L0:
         Dim Scrn1 As Point
         Dim i As Integer
         For i = 0 To 3
-            Scrn1.X = CType(AfinPnt(0, i) / HyojBnbo, Single)
-            Scrn1.Y = CType(AfinPnt(1, i) / HyojBnbo, Single)
+            Scrn1.X = AfinPnt(0, i) / HyojBnbo
+            Scrn1.Y = AfinPnt(1, i) / HyojBnbo
             LinPnt(i) = Pict2.PointToScreen(Scrn1)
         Next
         Dim Rpencolor As System.Drawing.Color

@@ -271,8 +271,8 @@ ProcErrCurv:
 			px0 = 1 - BmpWBun '輝度画像中心0,0
 			py0 = 1 - BmpHBun ' --> 輝度座標(xScrn,yScrn)
 			wkrMxPw1 = Math.Sqrt(px0 * px0 + py0 * py0) 'px0,py0 の半径
-			wkrMxPow = (wkrMxPw1 / rrMaxPsn) ^ CDbl(Beki) 'べき乗
-			wkRrat2 = CDbl(WaiRit) * wkrMxPow
+			wkrMxPow = (wkrMxPw1 / rrMaxPsn) ^ Beki 'べき乗
+			wkRrat2 = WaiRit * wkrMxPow
 			wkLocWai = wkRrat2 + 1.0
 			wkxScrn = (px0 * wkLocWai) + BmpWBun 'px0,py0 が wkLocWai倍された時の
 			wkyScrn = py0 * wkLocWai + BmpHBun ' 輝度座標(xScrn,yScrn を求める。
@@ -293,7 +293,7 @@ ProcErrCurv:
 		'** パワーカーブによる歪曲
 		XS = 130 : YS = 257
 		For StipS = 1 To 255
-			LocWai = (StipS / 255) ^ CDbl(Beki)
+			LocWai = (StipS / 255) ^ Beki
 			LocWai = WaiRit * LocWai ' パワーカーブ
 			' Multiplying by 1600 undoes the /2/16/100 scale used for CrvTb, so both graphs share
 			' one axis. Example: WaiRit=0.01 at StipS=255 draws 16 pixels right of the axis.
@@ -398,7 +398,7 @@ ProcErrWaiInv:
 		rrHosu = Math.Sqrt(HosuXS * HosuXS + HosuYS * HosuYS)
 
 		If HyoOn = 0 Then
-			locWai = (rrHosu / rrMaxPsn) ^ CDbl(Beki)
+			locWai = (rrHosu / rrMaxPsn) ^ Beki
 			locWai = WaiRit * locWai + 1 ' （歪曲曲率半径)
 			LabMssg.Text = "最大歪率とべき乗で定義 locWai=" & Format(locWai, "0.000")
 		Else
@@ -456,7 +456,7 @@ ProcErrWaiInv:
 				HosuXS = ColX - Xs2 : HosuYS = Line2 - Ys2 ' 理想中心からの距離を参照している
 				rrHosu = Math.Sqrt(HosuXS * HosuXS + HosuYS * HosuYS)
 				If HyoOn = 0 Then ' 歪曲半径を求める
-					locWai = (rrHosu / rrMaxPsn2) ^ CDbl(Beki)
+					locWai = (rrHosu / rrMaxPsn2) ^ Beki
 					locWai = WaiRit * locWai + 1 ' （勾配）
 				Else
 					HosuIdx = CInt(rrHosu / rrMaxPsn2 * 255.0) ' Hosuは常に0から255の範囲内
@@ -485,7 +485,7 @@ ProcErrWaiInv:
 				HosuXS = ColX - Xs2 : HosuYS = Line2 - Ys2 ' 理想中心からの距離を参照している
 				rrHosu = Math.Sqrt(HosuXS * HosuXS + HosuYS * HosuYS)
 				If HyoOn = 0 Then ' 歪曲半径を求める
-					locWai = (rrHosu / rrMaxPsn2) ^ CDbl(Beki)
+					locWai = (rrHosu / rrMaxPsn2) ^ Beki
 					locWai = WaiRit * locWai + 1 ' （勾配）
 				Else
 					HosuIdx = CInt(rrHosu / rrMaxPsn2 * 255.0) ' Hosuは常に0から255の範囲内

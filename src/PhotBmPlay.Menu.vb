@@ -55,7 +55,7 @@ Partial Class PhotBmPlay
             ' Each of the first 8 characters of StdSett must be a digit and goes into IntSett(1)
             ' to IntSett(8). A short string or a non-digit raises an error that goes to catchIt.
             For iX = 1 To 8 '8=idxの最大数?
-                IntSett(iX) = CInt(CLng(Mid(StdSett, iX, 1)))
+                IntSett(iX) = CInt(Mid(StdSett, iX, 1))
             Next
             Me.LabMssg.Text = IntSett(1).ToString & IntSett(2).ToString & IntSett(3).ToString & IntSett(4).ToString & " " & _
                         IntSett(5).ToString & IntSett(6).ToString & IntSett(7).ToString & IntSett(8).ToString
@@ -402,7 +402,7 @@ catchIt:
 
         ' Example: a 400 x 300 image gives a ratio of 1.333, so entering 200 yields 150. Adding
         ' 0.5 and then Fix rounds halves up for positive values.
-        obWscl = CDbl(PhotStd.BmpWdt2) / CDbl(PhotStd.BmpHgt2)
+        obWscl = PhotStd.BmpWdt2 / PhotStd.BmpHgt2
         ' Non-numeric text jumps to catchIt and leaves TextSyuk2 unchanged.
         iXx = CInt(Me.TextSyuk.Text) : iXy = Fix(iXx / obWscl + 0.5)
 

@@ -31,8 +31,8 @@ Partial Friend Class PhotBmPlay
 		
 		' Pointer positions are in display pixels. Multiplying by HyojBnbo gives bitmap pixels, so
 		' HyojBnbo=2 turns X=100 into xn=200.
-		xn = CInt(CSng(X * HyojBnbo))
-		yn = CInt(CSng(Y * HyojBnbo))
+		xn = CInt(X * HyojBnbo)
+		yn = CInt(Y * HyojBnbo)
 		
 		' With -1, a press that picks no corner or edge leaves nothing selected, and MouseMove
 		' then ignores the drag.
@@ -42,10 +42,10 @@ Partial Friend Class PhotBmPlay
 			Cursor = System.Windows.Forms.Cursors.Cross
 			
 			If Button = VB6.MouseButtonConstants.LeftButton Then
-				lx1 = CInt(System.Math.Sqrt(CDbl((AfinPnt(0, 0) - xn) * (AfinPnt(0, 0) - xn) + (AfinPnt(1, 0) - yn) * (AfinPnt(1, 0) - yn))))
-				lx2 = CInt(System.Math.Sqrt(CDbl((AfinPnt(0, 1) - xn) * (AfinPnt(0, 1) - xn) + (AfinPnt(1, 1) - yn) * (AfinPnt(1, 1) - yn))))
-				lx3 = CInt(System.Math.Sqrt(CDbl((AfinPnt(0, 2) - xn) * (AfinPnt(0, 2) - xn) + (AfinPnt(1, 2) - yn) * (AfinPnt(1, 2) - yn))))
-				lx4 = CInt(System.Math.Sqrt(CDbl((AfinPnt(0, 3) - xn) * (AfinPnt(0, 3) - xn) + (AfinPnt(1, 3) - yn) * (AfinPnt(1, 3) - yn))))
+				lx1 = CInt(System.Math.Sqrt((AfinPnt(0, 0) - xn) * (AfinPnt(0, 0) - xn) + (AfinPnt(1, 0) - yn) * (AfinPnt(1, 0) - yn)))
+				lx2 = CInt(System.Math.Sqrt((AfinPnt(0, 1) - xn) * (AfinPnt(0, 1) - xn) + (AfinPnt(1, 1) - yn) * (AfinPnt(1, 1) - yn)))
+				lx3 = CInt(System.Math.Sqrt((AfinPnt(0, 2) - xn) * (AfinPnt(0, 2) - xn) + (AfinPnt(1, 2) - yn) * (AfinPnt(1, 2) - yn)))
+				lx4 = CInt(System.Math.Sqrt((AfinPnt(0, 3) - xn) * (AfinPnt(0, 3) - xn) + (AfinPnt(1, 3) - yn) * (AfinPnt(1, 3) - yn)))
 				
 				' 99999 is the starting minimum. The strict < means a tie goes to the
 				' lower-numbered corner.
@@ -92,14 +92,14 @@ Partial Friend Class PhotBmPlay
 				
 				Rx01 = AfinPnt(0, 0) - AfinPnt(0, 3)
 				Ry01 = AfinPnt(1, 0) - AfinPnt(1, 3)
-				L01 = CSng(System.Math.Sqrt(CDbl(Rx01 * Rx01 + Ry01 * Ry01)))
+				L01 = CSng(System.Math.Sqrt(Rx01 * Rx01 + Ry01 * Ry01))
 				' Edge length over its vertical extent, negated, because the top corner has the
 				' smaller y. Offsets of 30 and -40 give L=50 and 1.25. A horizontal edge gives
 				' Infinity.
 				lpx = -(L01 / Ry01)
 				Rx02 = AfinPnt(0, 1) - AfinPnt(0, 2)
 				Ry02 = AfinPnt(1, 1) - AfinPnt(1, 2)
-				L02 = CSng(System.Math.Sqrt(CDbl(Rx02 * Rx02 + Ry02 * Ry02)))
+				L02 = CSng(System.Math.Sqrt(Rx02 * Rx02 + Ry02 * Ry02))
 				lpy = -(L02 / Ry02)
 				
 				LabMssg.Text = LabMssg.Text & vbCrLf & "L1/y1=" & lpx & " L2/y2=" & lpy
@@ -205,8 +205,8 @@ Partial Friend Class PhotBmPlay
 		Dim lx20 As Integer
 		Dim ly20 As Integer
 		
-		xn = CInt(CSng(X * HyojBnbo))
-		yn = CInt(CSng(Y * HyojBnbo))
+		xn = CInt(X * HyojBnbo)
+		yn = CInt(Y * HyojBnbo)
 		
 		If Button = 0 And KClipFlg = 1 Then
 			lx10 = Math.Abs(ClipPnt(0, 0) - xn)
@@ -314,9 +314,9 @@ Partial Friend Class PhotBmPlay
 		P3oldX = X
 		P3oldY = Y
 		
-		Pn3X = CInt(CSng(X - 2))
+		Pn3X = CInt(X - 2)
 		' Flips Y so the row at Y=257 reads 0 and Y=1 reads 256.
-		Pn3Ysw = CInt(CSng(256 + 1 - Y))
+		Pn3Ysw = CInt(256 + 1 - Y)
 		
 		StrMss = "（参考座標）X=" & Pn3X & "、Y=" & Pn3Ysw
 		
@@ -349,27 +349,27 @@ Partial Friend Class PhotBmPlay
 			subDsp4kaku()
 			
 			If 0 <= P3Zone And P3Zone <= 3 Then
-				AfinPnt(0, P3Zone) = CInt(CSng(AfinPnt(0, P3Zone) + (wm * HyojBnbo)))
-				AfinPnt(1, P3Zone) = CInt(CSng(AfinPnt(1, P3Zone) + (hm * HyojBnbo)))
+				AfinPnt(0, P3Zone) = CInt(AfinPnt(0, P3Zone) + (wm * HyojBnbo))
+				AfinPnt(1, P3Zone) = CInt(AfinPnt(1, P3Zone) + (hm * HyojBnbo))
 			ElseIf P3Zone = -1 Then
 				' A vertical drag moves the two top corners in opposite directions. Dragging up 10
 				' px narrows the top edge by 10*HyojBnbo on each side, while a horizontal drag
 				' shifts both corners.
 				If Math.Abs(wm) < Math.Abs(hm) Then
-					AfinPnt(0, 0) = CInt(CSng(AfinPnt(0, 0) - (hm * HyojBnbo)))
-					AfinPnt(0, 1) = CInt(CSng(AfinPnt(0, 1) + (hm * HyojBnbo)))
+					AfinPnt(0, 0) = CInt(AfinPnt(0, 0) - (hm * HyojBnbo))
+					AfinPnt(0, 1) = CInt(AfinPnt(0, 1) + (hm * HyojBnbo))
 				Else
-					AfinPnt(0, 0) = CInt(CSng(AfinPnt(0, 0) + (wm * HyojBnbo)))
-					AfinPnt(0, 1) = CInt(CSng(AfinPnt(0, 1) + (wm * HyojBnbo)))
+					AfinPnt(0, 0) = CInt(AfinPnt(0, 0) + (wm * HyojBnbo))
+					AfinPnt(0, 1) = CInt(AfinPnt(0, 1) + (wm * HyojBnbo))
 				End If
 				
 			ElseIf P3Zone = 9 Then
 				If Math.Abs(wm) < Math.Abs(hm) Then
-					AfinPnt(0, 3) = CInt(CSng(AfinPnt(0, 3) - (hm * HyojBnbo)))
-					AfinPnt(0, 2) = CInt(CSng(AfinPnt(0, 2) + (hm * HyojBnbo)))
+					AfinPnt(0, 3) = CInt(AfinPnt(0, 3) - (hm * HyojBnbo))
+					AfinPnt(0, 2) = CInt(AfinPnt(0, 2) + (hm * HyojBnbo))
 				Else
-					AfinPnt(0, 3) = CInt(CSng(AfinPnt(0, 3) + (wm * HyojBnbo)))
-					AfinPnt(0, 2) = CInt(CSng(AfinPnt(0, 2) + (wm * HyojBnbo)))
+					AfinPnt(0, 3) = CInt(AfinPnt(0, 3) + (wm * HyojBnbo))
+					AfinPnt(0, 2) = CInt(AfinPnt(0, 2) + (wm * HyojBnbo))
 				End If
 			End If
 			
@@ -385,12 +385,12 @@ Partial Friend Class PhotBmPlay
 			
 			lx1 = AfinPnt(0, 0) - AfinPnt(0, 3)
 			ly1 = AfinPnt(1, 0) - AfinPnt(1, 3)
-			L1 = CSng(System.Math.Sqrt(CDbl(lx1 * lx1 + ly1 * ly1)))
+			L1 = CSng(System.Math.Sqrt(lx1 * lx1 + ly1 * ly1))
 			lpx = -(L1 / ly1)
 			
 			lx2 = AfinPnt(0, 1) - AfinPnt(0, 2)
 			ly2 = AfinPnt(1, 1) - AfinPnt(1, 2)
-			L2 = CSng(System.Math.Sqrt(CDbl(lx2 * lx2 + ly2 * ly2)))
+			L2 = CSng(System.Math.Sqrt(lx2 * lx2 + ly2 * ly2))
 			lpy = -(L2 / ly2)
 			
 			LabMssg.Text = LabMssg.Text & vbCrLf & "L1/y1=" & lpx & " L2/y2=" & lpy

@@ -733,9 +733,9 @@ ErrHnd:
                 ' Adding 0.5 before Fix rounds halves upward for positive values, so 12750 gives
                 ' 128. Results are clamped to 0–255, so 26000 gives 255 and negative values give
                 ' 0.
-                w2 = CInt(Fix((CInt(B16Tb2(aa)) / 100) + 0.5))
-                mm = CInt(Fix((CInt(B16Tb2(aa + 1)) / 100) + 0.5))
-                kk = CInt(Fix((CInt(B16Tb2(aa + 2)) / 100) + 0.5))
+                w2 = CInt(Fix(B16Tb2(aa) / 100 + 0.5))
+                mm = CInt(Fix(B16Tb2(aa + 1) / 100 + 0.5))
+                kk = CInt(Fix(B16Tb2(aa + 2) / 100 + 0.5))
                 If w2 < 0 Then w2 = 0
                 If mm < 0 Then mm = 0
                 If kk < 0 Then kk = 0

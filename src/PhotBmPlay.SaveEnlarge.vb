@@ -278,7 +278,7 @@ subP3drwBmp_Error:
 			Dim sak3 As System.Drawing.Imaging.ImageCodecInfo = GetEncoderInfo("image/jpeg")
 			Dim sak4 As System.Drawing.Imaging.Encoder = System.Drawing.Imaging.Encoder.Quality
 			Dim encoderParams As New System.Drawing.Imaging.EncoderParameters(1)
-			Dim sak5 As New System.Drawing.Imaging.EncoderParameter(sak4, CInt(qualt))
+			Dim sak5 As New System.Drawing.Imaging.EncoderParameter(sak4, qualt)
 			encoderParams.Param(0) = sak5
 			If IntSett(5) = 1 Then
 				bmpw.Save(argPath, sak3, encoderParams)
