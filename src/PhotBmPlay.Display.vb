@@ -109,7 +109,7 @@ Jp:
         Pict2.Top -= 100
     End Sub
 
-    Private Sub ButtPcReDrw_Click1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtPcReDrw.Click
+    Private Sub ButtPcReDrw_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtPcReDrw.Click
 
         drawP1Draw()
         drawP1Print("", 0, -1, -1)
