@@ -1029,8 +1029,7 @@ L011:
     End Sub
 
     ''' <summary>
-    ''' Returns True only for a non-empty name without any listed character. Each early Exit
-    ''' Function returns the Boolean default, False.
+    ''' Returns True only for a non-empty name without any listed character.
     ''' </summary>
     Private Function funFilnamQ(ByVal argFn As String) As Boolean
         Dim RetVal As Boolean

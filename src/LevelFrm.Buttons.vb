@@ -204,8 +204,6 @@ Partial Friend Class LevelFrm
 
     '-======================================================
     Private Sub ButtBFcopy_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtBFcopy.Click
-        ' Errors in the statements below are not raised, and execution carries on with the next
-        ' statement.
         On Error Resume Next
         ' Stays "nop" when a pair of zeros stops the copy.
         LabMssg.Text = "nop"

@@ -25,9 +25,6 @@ Partial Friend Class LevelFrm
 	End Sub
 	'Windows フォーム デザイナで必要です。
     Private components As System.ComponentModel.IContainer
-    ''' <summary>
-    ''' ToolTip1 is not declared WithEvents, so no Handles clause can bind to its events.
-    ''' </summary>
     Public ToolTip1 As ToolTip
     Public WithEvents SplPict As System.Windows.Forms.PictureBox
     Public WithEvents ComCls As System.Windows.Forms.Button
@@ -54,88 +51,52 @@ Partial Friend Class LevelFrm
 
 	Public HoseShta As Integer
 	''' <summary>
-	''' A count of -1 means no entries. The arrays have bounds 0..500, so at most 501 entries fit
-	''' and any index must stay at or below 500.
+	''' A count of -1 means no entries.
 	''' </summary>
-	Dim P3TxCnt As Integer = -1 'ÆùºÞÌ§¸¼®Ýî•ñÀ²Ìß ¶³Ñ (-1)‚ÍNONE
-	''' <summary>
-	''' The first dimension runs 0..2, giving three bytes per entry.
-	''' </summary>
-	Dim P3TColr(2, 500) As Byte '•¶Žš—ñF
-	Dim P3TxtTb(500) As String '•¶Žš—ñ
-	Dim P3TlocX(500) As Short 'ÆùºÞýt‘ÎÀ°¼Þ•`‰æÊ®ÞÝ¼®³
-    Dim P3TlocY(500) As Short 'ÆùºÞýt‘ÎÀ°¼Þ•`‰æÊ®ÞÝ¼®³
+	Dim P3TxCnt As Integer = -1
+	Dim P3TColr(2, 500) As Byte
+	Dim P3TxtTb(500) As String
+	Dim P3TlocX(500) As Short
+    Dim P3TlocY(500) As Short
 	
 	''' <summary>
-	''' A count of -1 means no entries. These tables hold up to 2001 entries, with indexes 0..2000.
+	''' A count of -1 means no entries.
 	''' </summary>
-	Dim P3LiCnt As Integer = -1 'òÝÁ²Ìß ¶³Ñ (-1)‚ÍNONE
-	''' <summary>
-	''' Four bytes per entry, first index 0..3.
-	''' </summary>
-	Dim P3LColr(3, 2000) As Byte 'ò°ÝF
-    ''' <summary>
-    ''' Each entry holds four Short values, so every value must fit in -32768..32767.
-    ''' </summary>
-    Dim P3LinTb(3, 2000) As Short 'òÝÀ²ÌßÊX0,Y0,X1,Y1®³
+	Dim P3LiCnt As Integer = -1
+	Dim P3LColr(3, 2000) As Byte
+    Dim P3LinTb(3, 2000) As Short
 
-    Dim KStart As Integer 'ƒ‰ƒCƒfƒBƒ“ƒOŠJŽnƒ|ƒCƒ“ƒ^
+    Dim KStart As Integer
 
-    '-------------------  •`‰æ´³À
     Dim OrgWdt As Integer
     Dim OrgHgt As Integer
     Dim TheWdt As Integer
     Dim TheHgt As Integer
     Dim ScnSpHaba As Integer
-    ''' <summary>
-    ''' VB gives the upper bound here, so each of these arrays starts with two elements, 0 and 1.
-    ''' </summary>
     Dim BmpSpTb0(1) As Byte
     Dim BmpSpTb1(1) As Byte
-    '-------------------  •`‰æ´³V
     Dim ShapWdth As Integer
 
-    '-------------------------------- •â³®¸ÏÝ
-    Dim HistTb(255, 2) As Integer '—­ÃÞ 0:ÍÞ½¶³Ñ ‚O¶³Ñ‚P·°¼®³‚P‚Q·°¼®³
+    Dim HistTb(255, 2) As Integer
     Dim HistDai As Integer
 
-#Region "Œø‰ÊƒpƒŠƒ†"
+    Dim RedFr As Integer
+    Dim RedTo As Integer
+    Dim GrnFr As Integer
+    Dim GrnTo As Integer
+    Dim BluFr As Integer
+    Dim BluTo As Integer
 
-    Dim RedFr As Integer 'R¶³Ñ•\¶³Ñ
-    Dim RedTo As Integer 'R·°¼Þ–{¶³Ñ
-    Dim GrnFr As Integer 'G¶³Ñ•\¶³Ñ
-    Dim GrnTo As Integer 'G·°¼Þ–{¶³Ñ
-    Dim BluFr As Integer 'B¶³Ñ•\¶³Ñ
-    Dim BluTo As Integer 'B·°¼Þ–{¶³Ñ
+    Dim LabichL(6) As Integer
+    Dim LabichR(6) As Integer
+    Dim LabichLold(6) As Integer
+    Dim LabichRold(6) As Integer
 
-    ''' <summary>
-    ''' All four arrays share the upper bound 6, giving seven elements each, so they can be copied
-    ''' element by element without a bounds error.
-    ''' </summary>
-    Dim LabichL(6) As Integer 'Œücal±²Ìß
-    Dim LabichR(6) As Integer 'Œücal±²Ìß
-    Dim LabichLold(6) As Integer 'Œücal±²Ìß
-    Dim LabichRold(6) As Integer 'Œücal±²Ìß
-#End Region
+    Dim ProcCnt As Integer = 0
 
-#Region "‚Ó‚Á‚­‚µ"
-
-    ''' <summary>
-    ''' The count starts at 0.
-    ''' </summary>
-    Dim ProcCnt As Integer = 0 'ƒ‰ƒCƒkŽž‚Üƒhƒ^¯ÌÞ½¶³Ñ (—ÝŒvF0‹¦—¯)
-
-#End Region
-
-    ''' <summary>
-    ''' The preview flag starts at 0.
-    ''' </summary>
     Dim PreViewOn As Integer = 0
 
     Dim NowBelt As Integer
-    ''' <summary>
-    ''' ButtShft starts at 1, not 0.
-    ''' </summary>
     Dim ButtShft As Integer = 1
 
 End Class

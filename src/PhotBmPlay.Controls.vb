@@ -5,15 +5,8 @@ Imports VB = Microsoft.VisualBasic
 Partial Friend Class PhotBmPlay
 	Inherits System.Windows.Forms.Form
 #Region "Windows Form Designer generated code "
-	''' <summary>
-	''' WithEvents lets Handles clauses elsewhere in the form bind to these controls; assigning
-	''' another control to a field moves those handlers to it.
-	''' </summary>
 	Public WithEvents Label19a As System.Windows.Forms.Label
 	Public WithEvents Label19b As System.Windows.Forms.Label
-	''' <summary>
-	''' Shape1, Line11 and Line3 are Labels, so only Label members and events apply.
-	''' </summary>
 	Public WithEvents Shape1 As System.Windows.Forms.Label
 	Public WithEvents LabMaint As System.Windows.Forms.Label
 	Public WithEvents Line11 As System.Windows.Forms.Label
@@ -33,9 +26,6 @@ Partial Friend Class PhotBmPlay
 	Public WithEvents Label16 As System.Windows.Forms.Label
 	Public WithEvents Label23 As System.Windows.Forms.Label
 	Public WithEvents Label24 As System.Windows.Forms.Label
-	''' <summary>
-	''' Unlike Pict1 and Pict2, PictCom1 is a Panel and has no Image property.
-	''' </summary>
 	Public WithEvents PictCom1 As System.Windows.Forms.Panel
 	Public WithEvents Pict2 As System.Windows.Forms.PictureBox
 	Public WithEvents Pict1 As System.Windows.Forms.PictureBox

@@ -500,8 +500,6 @@ ErrHnd:
 
             '著作権の場合，透かし込み
             If Mid(TxtBmpFnam.Text, 1, 3) = "著作権" Then
-                ' Mid is 1-based, so the test above looks at the first three characters of the
-                ' file name.
                 subMkSukash()
             End If
 

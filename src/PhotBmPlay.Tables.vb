@@ -4,12 +4,7 @@ Imports VB = Microsoft.VisualBasic
 Partial Friend Class PhotBmPlay
 	Inherits System.Windows.Forms.Form
 	'PhotBmPlay-------------------------------------------------------
-	'(PictBoxæ½è¨»ç¨ç»é¢)
 	Public BmpTbx(1) As Byte
-	''' <summary>
-	''' Every array bound below is the highest index, so each holds one more element than the number
-	''' written. BmpTb0(1) has indices 0 and 1.
-	''' </summary>
 	Public BmpTb0(1) As Byte
 	Public Pict1Fnam As String = ""
 	Public Pict2Fnam As String = ""
@@ -23,91 +18,67 @@ Partial Friend Class PhotBmPlay
 	Public ReNewCnt As Short = 0
 	Public SagyoChu As Short = 0
 
-	''' <summary>
-	''' 401 by 41 bytes, 16441 in total.
-	''' </summary>
 	Public BytTbl(400, 40) As Byte
 
 	Public B16Tb2(1) As Short
 	Public B16Undo As Short = 1
     ' PhotBmText
     Public P1TxCnt As Short = -1
-    '1æ¬åé¨TBLå®£è¨ ç»é¢Index,è¡,æå­æ°=Str(100) (ååé¤åéæå­åéåç·æ°)
-	Public P1TxtTb(100) As String 'Index=æå­åæ° (åéå¶éãï¼è¡ææå¤§åã§åéãæå¤§100åã®æå­åã§ã)
+	Public P1TxtTb(100) As String
 	''' <summary>
 	''' Parallel to P1TxtTb, P1TlocX and P1TlocY, which all end at index 100, so one index reaches
 	''' all four. Changing one bound means changing them all.
 	''' </summary>
-	Public P1TColr(2, 100) As Byte 'Index=è²è¨­å®æå­ãã¿ã (åéå¶éãï¼ææçªå·Indexã§è¡)
+	Public P1TColr(2, 100) As Byte
     Public P1TlocX(100) As Short
-    Public P1TlocY(100) As Short ' (ç»é¢ä¸åæ¹åä½ç½®11/21)
+    Public P1TlocY(100) As Short
     ' PhotBmLine
     Public P1LiCnt As Short = -1
-    '1æ¬åé¨TBLå®£è¨ ç»é¢Index,è¡,è²0-3,ä¸æ¬ã®ç·æ°=Str(1000) (ä»åé¤åéç·åä½¿ç¨æé10000)
-	Public P1LColr(3, 1000) As Byte '(ä»è²ç¨®æ°ï¼0èµ¤,1é,ï¼è²,ï¼ãã¬ã¼ãåº¦ é·ã1çªç®ã¯è¨­å®å¤)
+	Public P1LColr(3, 1000) As Byte
 	''' <summary>
-	''' Must keep the same upper bound, 1000, as P1LColr so both tables share one index. The first
-	''' dimension has four rows, 0 to 3.
+	''' Must keep the same upper bound, 1000, as P1LColr so both tables share one index.
 	''' </summary>
-	Public P1LinTb(3, 1000) As Short '(ä¸æ¬ã®è¡ãç¹x2)+åç¹2ãã¤åå®£è¨)ä»§çªç®ã¯è¨­å®å¤
+	Public P1LinTb(3, 1000) As Short
     ' PhotBmText
     Public P2TxCnt As Short = -1
-    '2æ¬ç®ãTBLå®£è¨ æå­è²ã9ç¨®(BASEè¨ç®å¼è¦å®)8*0-8+9ç¨®=9*3
-	Public P2TColr(2, 100) As Byte 'Index=æå­åæ° red0,gane1,blue2
+	Public P2TColr(2, 100) As Byte
 
-    '2æ¬ç®ãTBLå®£è¨ æå­å
-	Public P2TxtTb(100) As String 'Index=æå­åæ° 2æ¬ç®æå­å=ãã¤ããº100+100å*41æå­
+	Public P2TxtTb(100) As String
     Public P2TlocX(100) As Short
-	Public P2TlocY(100) As Short ' (ç»é¢åã®ä½ç½®11/21) 
+	Public P2TlocY(100) As Short
     ' PhotBmLine
     Public P2LiCnt As Short = -1
 	''' <summary>
 	''' The second layer's line tables hold 101 entries, against 1001 for layer 1 and 2001 for layer
 	''' 3. Any loop shared between layers must use each layer's own bound.
 	''' </summary>
-	Public P2LColr(3, 100) As Byte '2æ¬ç®ä¸æ¬ãTBLå®£è¨ è²åå¤0-9è²9èµ¤,1é,2é»ï¼ï¼0è¦å®ç»é¢0-9å¹³å30å¤0-3ã°ã¬ã¼1000å¤0-255é·ãæ¨é0-1000
-	Public P2LinTb(3, 100) As Short '2æ¬ç®ä¸æ¬ãTBLå®£è¨ (1,ç¹+1)Index=è¡ç¹x2+åç¹2ãã¤åå®£è¨)
+	Public P2LColr(3, 100) As Byte
+	Public P2LinTb(3, 100) As Short
     ' PhotBmText
-    Public P3Zone As Short = -1 '0å¤ãã¯ãã¹ãã¼ãã£ã³ã°åºä¸­
-    ''' <summary>
-    ''' Starts at -1 before any text is stored.
-    ''' </summary>
+    Public P3Zone As Short = -1
     Public P3TxCnt As Short = -1
-    '3æ¬ç®ãTBLå®£è¨ æå­è²ã9ç¨®(BASEè¨ç®å¼è¦å®)8*0-8+9ç¨®=9*3
-	Public P3TColr(2, 100) As Byte 'Index=æå­åæ° red0,gane1,blue2
-    '3æ¬ç®ãTBLå®£è¨ æå­å
-	Public P3TxtTb(100) As String 'Index=æå­åæ° 2æ¬ç®æå­å=ãã¤ããº100+100å*41æå­
+	Public P3TColr(2, 100) As Byte
+	Public P3TxtTb(100) As String
     Public P3TlocX(100) As Short
-	Public P3TlocY(100) As Short ' (ç»é¢åã®ä½ç½®11/21) 
+	Public P3TlocY(100) As Short
     ' PhotBmLine
     Public P3LiCnt As Short = -1
-    '3æ¬ç®ä¸æ¬ãTBLå®£è¨ è²åå¤0-9è²9èµ¤,1é,2é»ï¼ï¼0è¦å®ç»é¢0-9å¹³å30å¤0-3ã°ã¬ã¼1000å¤0-255é·ãæ¨é0-1000
     Public P3LColr(3, 2000) As Byte
-    '3æ¬ç®ä¸æ¬ãTBLå®£è¨ (1,ç¹+1)Index=è¡ç¹x2+åç¹2ãã¤åå®£è¨)
     Public P3LinTb(3, 2000) As Short
 
     Public UsrNam As String = ""
     Public LiceSw As String = "YES"
 
-    '--- 11/03 ãã¹ãã¬ãã®ãã¹ã---
 	Public HistChk(255, 2) As Integer
-    ''' <summary>
-    ''' One row per level 0 to 255 and three columns. Integer holds counts above 32767, which Short
-    ''' cannot.
-    ''' </summary>
     Public HistTb(255, 2) As Integer
 
 
- 	'ãå³å½¢ã®åã¯ãªãã«ç
     Public ClipPnt(1, 1) As Integer
-    '--- 12/05 ååå¤å½¢ã¯ãªãã«ç---
- 	'ãå³å½¢ã®åã¯ãªãã«ç
 	Public AfinPnt(1, 3) As Integer
     ''' <summary>
     ''' Four entries, matching the second dimension of AfinPnt, which runs 0 to 3.
     ''' </summary>
     Public AfinBmoj(3) As String
-	'--- 12/06 ååå¤å½¢ç¨å¤æ°---
 	Public Vx1(1) As Double
 	Public Vx2(1) As Double
     Public Vy1(1) As Double
@@ -124,7 +95,6 @@ Partial Friend Class PhotBmPlay
     Public Sub New()
         MyBase.New()
 
-        'ã¾ãCall ã¯ã Windows Form å¤æ°´éã«å¿è¦ã§ãã
         InitializeComponent()
 
     End Sub
@@ -135,14 +105,9 @@ Partial Friend Class PhotBmPlay
                 components.Dispose()
             End If
         End If
-        ' Runs whether or not components exists, so the base form is always disposed.
         MyBase.Dispose(Disposing)
     End Sub
 
-    ''' <summary>
-    ''' Assigning a new control to a WithEvents field moves its Handles-clause handlers to that
-    ''' control.
-    ''' </summary>
     Public WithEvents ComScurv As Button
     Public WithEvents TextScurv As TextBox
     Public WithEvents TextScurG As TextBox

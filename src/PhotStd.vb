@@ -5,9 +5,6 @@ Module PhotStd
     ''' </summary>
     Public BmpTb2() As Byte = New Byte(1) {}
     Public BmpTb4() As Byte = New Byte(1) {}
-    ''' <summary>
-    ''' New Integer(10) creates 11 elements, indexed 0 to 10.
-    ''' </summary>
     Public Xsokwai() As Integer = New Integer(10) {}
     Public Ysokwai() As Integer = New Integer(10) {}
     Public ScnHaba1, ScnHaba2, ScnHaba4 As Integer
