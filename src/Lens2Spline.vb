@@ -1,10 +1,7 @@
 Option Strict Off
 Option Explicit On
 
-Imports VB = Microsoft.VisualBasic.Compatibility.VB6.Support
 Imports Microsoft.VisualBasic.Compatibility
-Imports System.IO
-Imports System.Text
 ''' <summary>
 ''' Edits the distortion curve. Control points Xsokwai and Ysokwai, Nsokwai in number, run from row
 ''' 0 to row 255, and a cubic spline through them gives an X for every row.

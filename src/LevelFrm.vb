@@ -1,7 +1,6 @@
 Option Strict Off
 Option Explicit On
 
-Imports VB = Microsoft.VisualBasic
 <Microsoft.VisualBasic.CompilerServices.DesignerGenerated()>
 Partial Friend Class LevelFrm
 	Inherits System.Windows.Forms.Form

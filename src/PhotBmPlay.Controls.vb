@@ -1,7 +1,6 @@
 Option Strict Off
 Option Explicit On
 
-Imports VB = Microsoft.VisualBasic
 Partial Friend Class PhotBmPlay
 	Inherits System.Windows.Forms.Form
 #Region "Windows Form Designer generated code "

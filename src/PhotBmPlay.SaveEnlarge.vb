@@ -1,12 +1,8 @@
 Option Strict Off
 Option Explicit On
 Imports VB = Microsoft.VisualBasic
-Imports System
 Imports System.IO
-Imports System.Drawing
-Imports System.Drawing.Drawing2D
 Imports System.Drawing.Imaging
-Imports System.Text
 Partial Friend Class PhotBmPlay
 	Inherits System.Windows.Forms.Form
 	'   PhotBmPlay.frm  (この画面の名前)     変数

@@ -1,7 +1,6 @@
 Option Strict Off
 Option Explicit On
 Imports System.IO
-Imports Microsoft.VisualBasic.Compatibility
 Partial Friend Class PhotBmPlay
 	Inherits System.Windows.Forms.Form
 	

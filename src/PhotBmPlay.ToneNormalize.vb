@@ -2,7 +2,6 @@ Option Strict Off
 Option Explicit On
 
 Imports VB = Microsoft.VisualBasic
-Imports System
 Imports Microsoft.VisualBasic.Compatibility
 Partial Friend Class PhotBmPlay
 	Inherits System.Windows.Forms.Form

@@ -1,8 +1,6 @@
 Option Strict Off
 Option Explicit On
 Imports VB = Microsoft.VisualBasic
-Imports System.IO
-Imports System.Runtime.InteropServices
 
 Partial Friend Class PhotBmPlay
 	Inherits System.Windows.Forms.Form

@@ -2,9 +2,6 @@ Option Strict Off
 Option Explicit On
 
 Imports VB = Microsoft.VisualBasic
-Imports Microsoft.VisualBasic.Compatibility
-Imports System
-Imports System.Windows.Forms
 
 Partial Friend Class PhotBmPlay
 	Inherits System.Windows.Forms.Form

@@ -1,9 +1,6 @@
 Option Strict Off
 Option Explicit On
 
-Imports VB = Microsoft.VisualBasic
-Imports Microsoft.Win32
-Imports System.Runtime.InteropServices
 
 
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> Partial Friend Class PhotBmPlay
