@@ -265,7 +265,6 @@ errhand:
         Dim gg As Integer
         Dim bb As Integer
         Dim IchiBuf As Integer
-        Dim HairetsuBBql() As String
 
         '-------------       画像表示中の処理のみ
         If TheWdt = 0 Then

@@ -558,7 +558,7 @@ subExt:
 	Private Sub subB16TonCrv0()
 		'B16ﾓｰﾄﾞでユーザ定義のトーンカーブに従って画素値変更
 		'グレー表示のトーンカーブ
-		Dim fTone, fSteL As Single
+		Dim fSteL As Single
 		Dim iXY, iY, iX, A, B, C, xYoff, xStep, ix1 As Integer
 
 		'argTonCrv(0～255) --> B16Tone(0～25500)へ中間点を補間しながら疑似線形で拡大する

@@ -22,7 +22,6 @@ Partial Friend Class PhotBmPlay
 		
 		Dim rX, rY As Single
 		
-		Dim iX, iY As Integer
 		Dim iTx As Integer
 		
 		Dim Moj() As String
@@ -200,7 +199,6 @@ Partial Friend Class PhotBmPlay
 		
 		Dim rX!, rY!
 		
-		Dim iX, iY As Integer
 		Dim iTx As Integer
 		
 		Dim Moj() As String
@@ -276,9 +274,7 @@ Partial Friend Class PhotBmPlay
 	Sub subFukasOrg(ByVal argAtai As Integer)
 		Dim Tbl(,) As Byte
 		Dim i As String
-		Dim iI As String
 		Dim J As String
-		Dim Ji As String
 		Dim kI As String
 		Dim Li As String
 		Dim Mi As String
@@ -298,14 +294,10 @@ Partial Friend Class PhotBmPlay
 		Dim Ai As String
 		Dim Bi As String
 		Dim CAi As String
-		Dim Di As String
-		Dim Ei As String
 		Dim ix, iy As Integer
 		Dim gN As Integer
 		Dim hN As Integer
 		Dim Irol As Integer, Igrn As Integer, Ibue As Integer
-		Dim Irol2 As Integer, Igrn2 As Integer, Ibue2 As Integer
-		Dim iytei, ixtei As Integer
 		
 		' Buffers shorter than 6 rows are left unchanged, and subPutBits2 is not called.
 		If PhotStd.BmpHgt2 < 6 Then Exit Sub

@@ -18,12 +18,10 @@ Partial Class PhotBmPlay
         Me.ListBox1.SelectedIndex = -1
         Me.ListBox1.Visible = False
 
-        Dim iRet As Integer
-
         If lsIdx = -1 Then Exit Sub
         If sY0(lsIdx) = 1 Then
             If SagyoChu = 1 Then
-                iRet = MsgBox("application busy.") : Exit Sub
+                MsgBox("application busy.") : Exit Sub
             ElseIf Me.B16Flag = 1 Then
                 Me.LabMssg.Text = "16bitﾃﾞｰﾀModeのとき選択できません。" : Exit Sub
             End If

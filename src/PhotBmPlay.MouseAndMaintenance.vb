@@ -5,8 +5,6 @@ Imports Microsoft.VisualBasic.Compatibility
 Partial Friend Class PhotBmPlay
 	Inherits System.Windows.Forms.Form
 	'デバグ用にLabtxTaimUとLabDbg1を書き込んだ版
-#Region "Windows フォーム デザイナ生成コード "
-#End Region
 	Private Sub PhotBmPlay_MouseDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles Me.MouseDown
 		' Integer division maps WinForms button flags to VB6 codes: Left (&H100000) gives 1, Right
 		' 2, Middle 4, matching VB6.MouseButtonConstants. The same shape below maps Shift, Ctrl
@@ -431,7 +429,7 @@ err_LabMaintClic:
 		Dim Shift As Short = System.Windows.Forms.Control.ModifierKeys \ &H10000
 		Dim X As Single = eventArgs.X
 		Dim Y As Single = eventArgs.Y
-		Dim K1, K0, J0, IX, IY, KpIX, KpIY, KpIdx As Integer
+		Dim KpIX, KpIY, KpIdx As Integer
 		Dim Teni, TenB, TenG, TenR As Integer
 		Dim Stri7 As String
 		' HyojBnbo scales display coordinates to bitmap pixels. At a scale of 2, a click at (10,5)

@@ -24,7 +24,7 @@ Partial Friend Class PhotBmPlay
 		
 		Dim lxm As Integer
 		Dim lx1, ly1, lx2, ly2 As Integer
-		Dim lx3, ly3, lx4, ly4 As Integer
+		Dim lx3, lx4 As Integer
 		
 		Dim xn, yn As Integer
 		Dim lpx, lpy As Single

@@ -18,8 +18,6 @@ Partial Friend Class PhotBmPlay
 	'   ｺﾏ送り中1
 	'   ｺﾏｶｳﾝﾀｰのタイマー用
 #End Region
-#Region "Windows フォーム デザイナで生成されたコード "
-#End Region
 	
 	Private Sub subHisDai(ByRef ArgIdx As Short)
 		'----Histgramのscaleを変る
@@ -427,7 +425,7 @@ L0:
 	Private Sub subScurv(ByRef syado As Single, ByRef argCrv As Single())
 		'----S-Curvをargにいれる，syadoは傾き
 		'   8-Sep-2011 Gammaも
-		Dim iP, LoopFlg As Integer
+		Dim iP As Integer
 		Dim gLut(255) As Integer
 		Dim gam, LutT As Double
 		Dim myu, extm, extp, ans As Double

@@ -20,8 +20,6 @@ Partial Friend Class PhotBmPlay
 		' 32767, so a curve value above 327.67 overflows CShort.
 		Dim CrvX(25500), CrvY(25500), CrvZ(25500) As Short
 		Dim IdxX As Integer
-		Dim x As Integer
-		Dim y As Integer
 		Dim FukaAdrs As Integer
 
 		Dim CurY As Integer
@@ -291,7 +289,7 @@ ErrHand:
 		SagyoChu = 0
 	End Sub
 	Private Sub subBoke4(ByRef wght As Integer, ByRef self As Integer)
-		Dim HikakuVal As Integer : Dim B As Integer : Dim G As Integer : Dim R As Integer
+		Dim HikakuVal As Integer
 		Dim XPos As Integer : Dim CurY As Integer
 		Dim KencabP1 As Integer : Dim KencabM1 As Integer
 		Dim BokashMod As Integer

@@ -14,9 +14,6 @@ Partial Friend Class PhotBmPlay
 	Private Sub subUnShrp2(ByRef wght As Single, ByRef self As Single)
 		Dim Trow As Integer
 		Dim j As Integer
-		Dim x0 As Integer
-		Dim x1 As Integer
-		Dim x2 As Integer
 		Dim y0 As Integer
 		Dim y1 As Integer
 		Dim y2 As Integer
@@ -27,17 +24,7 @@ Partial Friend Class PhotBmPlay
 		Dim dXl3 As Integer
 		Dim dXl4 As Integer
 		
-		Dim dYl0 As Integer
-		Dim dYl1 As Integer
-		Dim dYl2 As Integer
 		Dim dYl3 As Integer
-		Dim dYl4 As Integer
-		
-		Dim ijprd As Integer
-		Dim ijmns As Integer
-		Dim ijself As Integer
-		Dim ijplus As Integer
-		Dim ijprd2 As Integer
 		
 		Dim row As Integer
 		Dim dw3 As Single
@@ -48,12 +35,10 @@ Partial Friend Class PhotBmPlay
 		Dim wghD As Single
 		Dim wghself As Single
 		
-		Dim dWeit As Single
 		Dim fself As Single
 		Dim fBunbo As Single
 		
 		Dim Colr1 As Single
-		Dim Incriment As Integer
 		Dim tmpScnHaba2 As Integer
 		
 		tmpScnHaba2 = ScnHaba2
@@ -201,38 +186,23 @@ Partial Friend Class PhotBmPlay
 	Private Sub subUnShrp(ByRef wght As Single, ByRef self As Single)
 		Dim Trow As Integer
 		Dim j As Integer
-		Dim x0 As Integer
-		Dim x1 As Integer
-		Dim x2 As Integer
-		Dim y0 As Integer
 		Dim y1 As Integer
 		Dim y2 As Integer
 		
 		Dim dXl0 As Integer
-		Dim dXl1 As Integer
 		Dim dXl2 As Integer
-		
-		Dim ijprd As Integer
-		Dim ijmns As Integer
-		Dim ijself As Integer
-		Dim ijplus As Integer
-		Dim ijprd2 As Integer
 		
 		Dim row As Integer
 		Dim dw3 As Single
 		
 		Dim wghA As Single
 		Dim wghB As Single
-		Dim wghC As Single
-		Dim wghself As Single
 		
-		Dim dWeit As Single
 		Dim fself As Single
 		Dim fBunbo As Single
 		
 		Dim Colr1 As Single
 		
-		Dim Incriment As Integer
 		Dim tmpScnHaba2 As Integer
 		
 		tmpScnHaba2 = ScnHaba2
