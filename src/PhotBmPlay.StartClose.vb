@@ -535,15 +535,15 @@ Wait_fi9:
 		End If
 	End Sub
 	Private Sub PhotBmPlay_FormClosed(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
-		Dim LPCTSTR As String
+		Dim FileBit16 As String
 
 		On Error Resume Next
 
 		Kill(workFnam)
 
-		LPCTSTR = ".\b16tb2.bin"
-		If File.Exists(LPCTSTR) Then
-			Kill(LPCTSTR)
+		FileBit16 = ".\b16tb2.bin"
+		If File.Exists(FileBit16) Then
+			Kill(FileBit16)
 		End If
 
 		Call subxTran1(LicText)
