@@ -399,28 +399,28 @@ Friend Class Lens2Spline
 
 	Private Sub subP3waku()
 		' P3-over-laying waku
-		drawP3DrwLin(&HC0C0C0, 1, 2S, 257, 385S, 257)
-		drawP3DrwLin(&HC0C0C0, 1, 385S, 257, 385S, 2)
-		drawP3DrwLin(&HC0C0C0, 1, 385S, 2, 2S, 2)
-		drawP3DrwLin(&HC0C0C0, 1, 2S, 2, 2S, 257)
-		drawP3DrwLin(&HC0C0C0, 1, 2S, 33, 385S, 33)
-		drawP3DrwLin(&HC0C0C0, 1, 2S, 65, 385S, 65)
-		drawP3DrwLin(&HC0C0C0, 1, 2S, 97, 385S, 97)
-		drawP3DrwLin(&HC0C0C0, 1, 2S, 129, 385S, 129)
-		drawP3DrwLin(&HC0C0C0, 1, 2S, 161, 385S, 161)
-		drawP3DrwLin(&HC0C0C0, 1, 2S, 193, 385S, 193)
-		drawP3DrwLin(&HC0C0C0, 1, 2S, 225, 385S, 225)
-		drawP3DrwLin(&HC0C0C0, 1, 33S, 2, 33S, 257)
-		drawP3DrwLin(&HC0C0C0, 1, 65S, 2, 65S, 257)
-		drawP3DrwLin(&HC0C0C0, 1, 97S, 2, 97S, 257)
-		drawP3DrwLin(&HC0C0C0, 1, 129S, 2, 129S, 257)
-		drawP3DrwLin(&HC0C0C0, 1, 161S, 2, 161S, 257)
-		drawP3DrwLin(&HC0C0C0, 1, 193S, 2, 193S, 257)
-		drawP3DrwLin(&HC0C0C0, 1, 225S, 2, 225S, 257)
-		drawP3DrwLin(&HC0C0C0, 1, 257S, 2, 257S, 257)
-		drawP3DrwLin(&HC0C0C0, 1, 289S, 2, 289S, 257)
-		drawP3DrwLin(&HC0C0C0, 1, 321S, 2, 321S, 257)
-		drawP3DrwLin(&HC0C0C0, 1, 353S, 2, 353S, 257)
+		drawP3DrwLin(&HC0C0C0, 1, 2, 257, 385, 257)
+		drawP3DrwLin(&HC0C0C0, 1, 385, 257, 385, 2)
+		drawP3DrwLin(&HC0C0C0, 1, 385, 2, 2, 2)
+		drawP3DrwLin(&HC0C0C0, 1, 2, 2, 2, 257)
+		drawP3DrwLin(&HC0C0C0, 1, 2, 33, 385, 33)
+		drawP3DrwLin(&HC0C0C0, 1, 2, 65, 385, 65)
+		drawP3DrwLin(&HC0C0C0, 1, 2, 97, 385, 97)
+		drawP3DrwLin(&HC0C0C0, 1, 2, 129, 385, 129)
+		drawP3DrwLin(&HC0C0C0, 1, 2, 161, 385, 161)
+		drawP3DrwLin(&HC0C0C0, 1, 2, 193, 385, 193)
+		drawP3DrwLin(&HC0C0C0, 1, 2, 225, 385, 225)
+		drawP3DrwLin(&HC0C0C0, 1, 33, 2, 33, 257)
+		drawP3DrwLin(&HC0C0C0, 1, 65, 2, 65, 257)
+		drawP3DrwLin(&HC0C0C0, 1, 97, 2, 97, 257)
+		drawP3DrwLin(&HC0C0C0, 1, 129, 2, 129, 257)
+		drawP3DrwLin(&HC0C0C0, 1, 161, 2, 161, 257)
+		drawP3DrwLin(&HC0C0C0, 1, 193, 2, 193, 257)
+		drawP3DrwLin(&HC0C0C0, 1, 225, 2, 225, 257)
+		drawP3DrwLin(&HC0C0C0, 1, 257, 2, 257, 257)
+		drawP3DrwLin(&HC0C0C0, 1, 289, 2, 289, 257)
+		drawP3DrwLin(&HC0C0C0, 1, 321, 2, 321, 257)
+		drawP3DrwLin(&HC0C0C0, 1, 353, 2, 353, 257)
 	End Sub
 
 
@@ -791,7 +791,7 @@ L011:
 			' swapped order, so drawP3Draw reproduces the same colour.
 			R = (argColr \ &H10000)
 			G = ((argColr - R * &H10000) \ &H100)
-			B = (argColr - R * &H10000 - G * 256S)
+			B = (argColr - R * &H10000 - G * 256)
 			P3LColr(0, P3LiCnt) = B
 			P3LColr(1, P3LiCnt) = G
 			P3LColr(2, P3LiCnt) = R
@@ -826,7 +826,7 @@ L011:
             R = argColr \ &H10000
             G = (((argColr - R * &H10000) \ &H100))
 
-            B = argColr - R * &H10000 - G * 256S
+            B = argColr - R * &H10000 - G * 256
             For I = 0 To UBound(StrArray)
                 P3TxCnt = P3TxCnt + 1
                 P3TxtTb(P3TxCnt) = StrArray(I)
@@ -843,7 +843,7 @@ L011:
                     End If
                 Else
                     P3TlocX(P3TxCnt) = argX
-                    P3TlocY(P3TxCnt) = argY + (I) * 13S
+                    P3TlocY(P3TxCnt) = argY + I * 13
                 End If
             Next
         Else

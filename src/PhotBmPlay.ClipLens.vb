@@ -226,11 +226,11 @@ ProcErrCurv:
 		Call drawP3DrwLin(RGB(128, 224, 224), 3, 130, 2, 130, 258)
 		'** Ｘ軸
 		For JCnt = 0 To 256 Step 32
-			Call drawP3DrwLin(RGB(128, 224, 224), 1, 2, CShort(2 + JCnt), 258%, CShort(2 + JCnt))
+			Call drawP3DrwLin(RGB(128, 224, 224), 1, 2, CShort(2 + JCnt), 258, CShort(2 + JCnt))
 		Next
 		'** Ｙ軸
 		For JCnt = 0 To 256 Step 16
-			Call drawP3DrwLin(RGB(128, 224, 224), 1, CShort(2 + JCnt), 2%, CShort(2 + JCnt), 258%)
+			Call drawP3DrwLin(RGB(128, 224, 224), 1, CShort(2 + JCnt), 2, CShort(2 + JCnt), 258)
 		Next
 
 	End Sub
