@@ -132,11 +132,6 @@ Friend Class Lens2Spline
     End Sub
 
 	Private Sub Lens2Spline_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseMove
-		Dim Button As Short = eventArgs.Button \ &H100000
-		Dim Shift As Short = System.Windows.Forms.Control.ModifierKeys \ &H10000
-		Dim xs As Single = eventArgs.X
-		Dim ys As Single = eventArgs.Y
-
 		Cursor = System.Windows.Forms.Cursors.Default
 	End Sub
 
@@ -478,7 +473,6 @@ Friend Class Lens2Spline
 		Dim Iw, Pinsert As Double
 
 		Dim Xk, Yk As Integer
-		Dim Shift As Short = System.Windows.Forms.Control.ModifierKeys \ &H10000
 		Dim xs As Single = eventArgs.X
 		Dim ys As Single = eventArgs.Y
 
@@ -588,7 +582,6 @@ Friend Class Lens2Spline
 
 	Private Sub Pict3_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles Pict3.MouseMove
 		Dim Button As Short = eventArgs.Button \ &H100000
-		Dim Shift As Short = System.Windows.Forms.Control.ModifierKeys \ &H10000
 		Dim xs As Single = eventArgs.X
 		Dim ys As Single = eventArgs.Y
 
@@ -630,11 +623,6 @@ Friend Class Lens2Spline
     End Sub
 
 	Private Sub Pict3_MouseUp(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles Pict3.MouseUp
-		Dim Button As Short = eventArgs.Button \ &H100000
-		Dim Shift As Short = System.Windows.Forms.Control.ModifierKeys \ &H10000
-		Dim xs As Single = eventArgs.X
-		Dim ys As Single = eventArgs.Y
-
 		' Releasing any button ends the drag.
 		Kmove = 0
 

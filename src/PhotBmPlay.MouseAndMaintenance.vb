@@ -7,10 +7,8 @@ Partial Friend Class PhotBmPlay
 	'デバグ用にLabtxTaimUとLabDbg1を書き込んだ版
 	Private Sub PhotBmPlay_MouseDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles Me.MouseDown
 		' Integer division maps WinForms button flags to VB6 codes: Left (&H100000) gives 1, Right
-		' 2, Middle 4, matching VB6.MouseButtonConstants. The same shape below maps Shift, Ctrl
-		' and Alt to 1, 2 and 4.
+		' 2, Middle 4, matching VB6.MouseButtonConstants.
 		Dim Button As Short = eventArgs.Button \ &H100000
-		Dim Shift As Short = System.Windows.Forms.Control.ModifierKeys \ &H10000
 		Dim X As Single = eventArgs.X
 		Dim Y As Single = eventArgs.Y
 		'＊＊＊＊＊＊＊＊＊＊＊    マウスを押した時の処理　ボタン>1    ＊＊＊＊＊＊＊＊＊＊；
@@ -30,10 +28,6 @@ Partial Friend Class PhotBmPlay
 		End If
 	End Sub
 	Private Sub PhotBmPlay_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles Me.MouseMove
-		Dim Button As Short = eventArgs.Button \ &H100000
-		Dim Shift As Short = System.Windows.Forms.Control.ModifierKeys \ &H10000
-		Dim X As Single = eventArgs.X
-		Dim Y As Single = eventArgs.Y
 		'＊＊＊＊＊＊＊＊＊＊＊    マウスを押しながらでない動き＊＊＊＊＊＊＊＊＊＊；
 		Cursor = System.Windows.Forms.Cursors.Default
 	End Sub
@@ -349,7 +343,6 @@ err_LabMaintClic:
 	End Sub
 	Private Sub PictCom1_MouseDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles PictCom1.MouseDown
 		Dim Button As Short = eventArgs.Button \ &H100000
-		Dim Shift As Short = System.Windows.Forms.Control.ModifierKeys \ &H10000
 		Dim X As Single = eventArgs.X
 		Dim Y As Single = eventArgs.Y
 		'＊＊＊＊＊＊＊＊＊＊＊    マウスを押した時の処理　ボタン>1    ＊＊＊＊＊＊＊＊＊＊；
@@ -368,10 +361,6 @@ err_LabMaintClic:
 		End If
 	End Sub
 	Private Sub PictCom1_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles PictCom1.MouseMove
-		Dim Button As Short = eventArgs.Button \ &H100000
-		Dim Shift As Short = System.Windows.Forms.Control.ModifierKeys \ &H10000
-		Dim X As Single = eventArgs.X
-		Dim Y As Single = eventArgs.Y
 		'＊＊＊＊＊＊＊＊＊＊＊    マウスを押しながらでない動き＊＊＊＊＊＊＊＊＊＊；
 		Cursor = System.Windows.Forms.Cursors.Default
 		' VB.Timer counts seconds since midnight. Half a second after KpmvJkok is set, dragging is
@@ -385,7 +374,6 @@ err_LabMaintClic:
 	End Sub
 	Private Sub PictCom2_MouseDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles PictCom2.MouseDown
 		Dim Button As Short = eventArgs.Button \ &H100000
-		Dim Shift As Short = System.Windows.Forms.Control.ModifierKeys \ &H10000
 		Dim X As Single = eventArgs.X
 		Dim Y As Single = eventArgs.Y
 		'＊＊＊＊＊＊＊＊＊＊＊    マウスを押した時の処理　ボタン>1    ＊＊＊＊＊＊＊＊＊＊；
@@ -405,7 +393,6 @@ err_LabMaintClic:
 	End Sub
 	Private Sub PictCom2_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles PictCom2.MouseMove
 		Dim Button As Short = eventArgs.Button \ &H100000
-		Dim Shift As Short = System.Windows.Forms.Control.ModifierKeys \ &H10000
 		Dim X As Single = eventArgs.X
 		Dim Y As Single = eventArgs.Y
 		'＊＊＊＊＊＊＊＊＊＊＊    マウスを押しながらでない動き＊＊＊＊＊＊＊＊＊＊；
@@ -426,7 +413,6 @@ err_LabMaintClic:
     End Sub
 	Private Sub Pict1_MouseDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles Pict1.MouseDown
 		Dim Button As Short = eventArgs.Button \ &H100000
-		Dim Shift As Short = System.Windows.Forms.Control.ModifierKeys \ &H10000
 		Dim X As Single = eventArgs.X
 		Dim Y As Single = eventArgs.Y
 		Dim KpIX, KpIY, KpIdx As Integer
@@ -471,7 +457,6 @@ err_LabMaintClic:
     End Sub
     Private Sub Pict1_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles Pict1.MouseMove
         Dim Button As Short = eventArgs.Button \ &H100000
-        Dim Shift As Short = System.Windows.Forms.Control.ModifierKeys \ &H10000
         Dim X As Single = eventArgs.X
         Dim Y As Single = eventArgs.Y
         Cursor = System.Windows.Forms.Cursors.Cross

@@ -871,10 +871,6 @@ Friend Class SplineFrm
 		ButtReDsp.PerformClick()
 	End Sub
 	Private Sub SplineFrm_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseMove
-		Dim Button As Short = eventArgs.Button \ &H100000
-		Dim Shift As Short = System.Windows.Forms.Control.ModifierKeys \ &H10000
-		Dim X As Single = eventArgs.X
-		Dim Y As Single = eventArgs.Y
 		Me.Cursor = System.Windows.Forms.Cursors.Default
 	End Sub
 	Private Sub SplineFrm_FormClosed(ByVal eventSender As Object, ByVal eventArgs As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
@@ -1116,7 +1112,6 @@ Friend Class SplineFrm
 		' MouseButtons.Left is &H100000, Right &H200000 and Middle &H400000, so this gives 1, 2 or
 		' 4. Button > 1 below means right or middle.
 		Dim Button As Short = eventArgs.Button \ &H100000
-		Dim Shift As Short = System.Windows.Forms.Control.ModifierKeys \ &H10000
 		Dim X As Single = eventArgs.X
 		Dim Y As Single = eventArgs.Y
 		' The 0..255 box is drawn 2 pixels in with Y flipped: pixel (2,257) is (0,0) and (257,2)
@@ -1294,7 +1289,6 @@ lastof3:
 	End Function
 	Private Sub Pict3_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles Pict3.MouseMove
 		Dim Button As Short = eventArgs.Button \ &H100000
-		Dim Shift As Short = System.Windows.Forms.Control.ModifierKeys \ &H10000
 		Dim X As Single = eventArgs.X
 		Dim Y As Single = eventArgs.Y
 		Dim xx As Integer
@@ -1335,9 +1329,6 @@ lastof3:
 	End Sub
 	Private Sub Pict3_MouseUp(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles Pict3.MouseUp
 		Dim Button As Short = eventArgs.Button \ &H100000
-		Dim Shift As Short = System.Windows.Forms.Control.ModifierKeys \ &H10000
-		Dim X As Single = eventArgs.X
-		Dim Y As Single = eventArgs.Y
 		If Button = VB6.MouseButtonConstants.LeftButton Then
 			If 0 < Kmove Then
 				subGazoHose()
