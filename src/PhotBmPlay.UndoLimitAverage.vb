@@ -22,8 +22,8 @@ Partial Friend Class PhotBmPlay
             MsgBox("application busy.")
             Exit Sub
         End If
-        ' Busy flag set here, never in the callers, and cleared by ButtLimit/ComHeikin when they
-        ' finish. DoEvents in their loops can deliver another click, and this check turns it away.
+        ' Busy flag set here, never in the callers, and cleared by each caller when it finishes.
+        ' DoEvents in their loops can deliver another click, and this check turns it away.
         SagyoChu = 1
 
         ' In 16-bit mode with undo off, the edit may proceed but no copy is taken and ComUndo is
