@@ -360,7 +360,7 @@ subP3drwBmp_Error:
 			BmpWdt2 = CInt(BmpWdtw * argFacX) : BmpHgt2 = BmpHgtw
 			Call subPutB2pre() : ReDim BmpTb2(ScnHaba2 * BmpHgt2 - 1)
 			For iyt = 0 To BmpHgt2 - 1
-				If iyt Mod 100 = 0 Then 'M.100=0  '
+				If iyt Mod 100 = 0 Then
 					System.Windows.Forms.Application.DoEvents()
 					Shape1.Width = CInt((ShapWdth * iyt) / BmpHgt2)
 					Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
@@ -393,7 +393,7 @@ subP3drwBmp_Error:
 			' For vertical stretching, columns are the outer loop, so the progress bar follows
 			' columns.
 			For ixt = 0 To BmpWdt2 - 1
-				If ixt Mod 100 = 0 Then 'M.100=0  '
+				If ixt Mod 100 = 0 Then
 					System.Windows.Forms.Application.DoEvents()
 					Shape1.Width = CInt((ShapWdth * ixt) / BmpWdt2)
 					Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
