@@ -134,7 +134,7 @@ Partial Friend Class PhotBmPlay
 		Shape1.Width = ShapWdth
 	End Sub
 	Private Sub ComSaveImg_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles ComSaveImg.Click
-		Dim sak1, sak2, pic1fn, sak4 As String
+		Dim SaveFnam, SaveExt, pic1fn, AskMssg As String
 		If SagyoChu = 1 Then MsgBox("application busy.") : Exit Sub
 		If TxtInpDir.Text = "" Or TxtBmpFnam.Text = "" Then
 			LabMssg.Text = "ﾌｫﾙﾀﾞとﾌｧｲﾙ名を指定して下さい。" : Exit Sub
@@ -147,58 +147,58 @@ Partial Friend Class PhotBmPlay
 		' it falls through to bmp below.
 		Dim dirTok() As String = (Split(TxtBmpFnam.Text, ".", -1, CompareMethod.Text)) : Dim Jmax, j As Integer
 		Jmax = UBound(dirTok)
-		sak1 = "" : sak2 = "" : LabMssg.Text = ""
+		SaveFnam = "" : SaveExt = "" : LabMssg.Text = ""
 		If Jmax < 0 Then
 			LabMssg.Text = "ファイル名が不適切。" : Exit Sub
 		End If
 		If Jmax = 0 Then
-			sak1 = dirTok(0) & "." 'BMPファイル名の主要部そのとおり
+			SaveFnam = dirTok(0) & "." 'BMPファイル名の主要部そのとおり
 		Else
 			For j = 0 To Jmax - 1
-				sak1 = sak1 & dirTok(j) & "." 'dirTok[]はTxtBmpFnamそのとおり
+				SaveFnam = SaveFnam & dirTok(j) & "." 'dirTok[]はTxtBmpFnamそのとおり
 			Next
-			sak2 = dirTok(Jmax) : sak2 = LCase(sak2)
+			SaveExt = dirTok(Jmax) : SaveExt = LCase(SaveExt)
 		End If
-		'sak2の拡張子候補：bmp/tif/jpg
+		'SaveExtの拡張子候補：bmp/tif/jpg
 		If IntSett(8) = 1 Then 'ユーザー設定のため
-			If sak2 <> "bmp" And sak2 <> "tif" Then
-				sak2 = "bmp" : TxtBmpFnam.Text = sak1 & sak2
+			If SaveExt <> "bmp" And SaveExt <> "tif" Then
+				SaveExt = "bmp" : TxtBmpFnam.Text = SaveFnam & SaveExt
 				Call funMsgBox("bmp/tif 以外で画像保存するとき、" & vbCrLf & vbCrLf & "bmpになります。", MsgBoxStyle.OkOnly)
 			End If
 		Else
-			If sak2 <> "bmp" And sak2 <> "tif" And sak2 <> "jpg" Then
-				sak2 = "bmp" : TxtBmpFnam.Text = sak1 & sak2
+			If SaveExt <> "bmp" And SaveExt <> "tif" And SaveExt <> "jpg" Then
+				SaveExt = "bmp" : TxtBmpFnam.Text = SaveFnam & SaveExt
 				Call funMsgBox("bmp/tif/jpg 以外で画像保存するとき、" & vbCrLf & vbCrLf & "bmpになります。", MsgBoxStyle.OkOnly)
 			End If
 		End If
-		sak1 = sak1 & sak2
-		Dim sak3 As String = TxtInpDir.Text & "\" & sak1
-		If System.IO.File.Exists(sak3) = True Then
+		SaveFnam = SaveFnam & SaveExt
+		Dim SavePath As String = TxtInpDir.Text & "\" & SaveFnam
+		If System.IO.File.Exists(SavePath) = True Then
 			If IntSett(2) = 1 Then 'オプション設定において、ファイル名入力窓にて表示しているとき
 				Dim bmpMoji As String : bmpMoji = ""
-				Call subP3drwBmp(sak3, bmpMoji)
+				Call subP3drwBmp(SavePath, bmpMoji)
 				If bmpMoji <> "" Then LabMssg.Text = "上の表示は「書込予定ファイル」の画像" & vbCrLf & "ｻｲｽﾞ " & bmpMoji
 			End If
 			pic1fn = System.IO.Path.GetFileName(Pict1Fnam) '読込ファイル名を取得
 			' Only file names are compared, without case, so the same name in another folder still
 			' counts as the loaded file.
-			If LCase(pic1fn) = LCase(sak1) Then
-				sak4 = "画像保存：同名ﾌｧｲﾙあり、置き換えますか？" & vbCrLf & vbCrLf & "（読込時とﾌｧｲﾙ名同じ）"
+			If LCase(pic1fn) = LCase(SaveFnam) Then
+				AskMssg = "画像保存：同名ﾌｧｲﾙあり、置き換えますか？" & vbCrLf & vbCrLf & "（読込時とﾌｧｲﾙ名同じ）"
 			Else
-				sak4 = "画像保存：同名ﾌｧｲﾙあり、置き換えますか？" & vbCrLf _
-				& "書込ﾌｧｲﾙ名 ： " & sak1 & vbCrLf _
+				AskMssg = "画像保存：同名ﾌｧｲﾙあり、置き換えますか？" & vbCrLf _
+				& "書込ﾌｧｲﾙ名 ： " & SaveFnam & vbCrLf _
 				& "（ 読込時 ： " & pic1fn & " ）"
 			End If
-			If funMsgBox(sak4, MsgBoxStyle.YesNo) = vbYes Then
-				System.IO.File.Delete(sak3) : subSaveImg(sak2, sak3)
-				LabMssg.Text = LabMssg.Text & "Save(rePlace)した。" & vbCrLf & sak3 : Pict2Fnam = sak3
+			If funMsgBox(AskMssg, MsgBoxStyle.YesNo) = vbYes Then
+				System.IO.File.Delete(SavePath) : subSaveImg(SaveExt, SavePath)
+				LabMssg.Text = LabMssg.Text & "Save(rePlace)した。" & vbCrLf & SavePath : Pict2Fnam = SavePath
 				ReNewCnt = 0 : LabUpdCnt.Text = ""
 			Else
 				LabMssg.Text = "Saveしなかった。"
 			End If
 			Call drawP3Clear()
 		Else
-			Call subSaveImg(sak2, sak3) : LabMssg.Text = LabMssg.Text & "Saveした。" & vbCrLf & sak3 : Pict2Fnam = sak3
+			Call subSaveImg(SaveExt, SavePath) : LabMssg.Text = LabMssg.Text & "Saveした。" & vbCrLf & SavePath : Pict2Fnam = SavePath
 			ReNewCnt = 0 : LabUpdCnt.Text = ""
 		End If
 		TeiSykFlg = 0
@@ -251,35 +251,35 @@ subP3drwBmp_Error:
 				LabMssg.Text = "(Pict2.Image→)"
 			End If
 		ElseIf argExt = "tif" Then
-			Dim sak3 As System.Drawing.Imaging.ImageCodecInfo = GetEncoderInfo("image/tiff")
-			Dim sak4 As System.Drawing.Imaging.Encoder = System.Drawing.Imaging.Encoder.ColorDepth
+			Dim codecInfo As System.Drawing.Imaging.ImageCodecInfo = GetEncoderInfo("image/tiff")
+			Dim encoderKind As System.Drawing.Imaging.Encoder = System.Drawing.Imaging.Encoder.ColorDepth
 			Dim encoderParams As New System.Drawing.Imaging.EncoderParameters(1)
 			' TIFF is written with 24-bit colour depth.
-			Dim sak5 As New System.Drawing.Imaging.EncoderParameter(sak4, 24&)
-			encoderParams.Param(0) = sak5
+			Dim encoderParam As New System.Drawing.Imaging.EncoderParameter(encoderKind, 24&)
+			encoderParams.Param(0) = encoderParam
 			If IntSett(5) = 1 Then
-				bmpw.Save(argPath, sak3, encoderParams)
+				bmpw.Save(argPath, codecInfo, encoderParams)
 			Else
-				Pict2.Image.Save(argPath, sak3, encoderParams)
+				Pict2.Image.Save(argPath, codecInfo, encoderParams)
 				LabMssg.Text = "(Pict2.Image→)"
 			End If
 		ElseIf argExt = "jpg" Then
-			Dim sak6 As String : sak6 = "～64：Poor、 65-74：Bad、" & vbCrLf _
+			Dim qualityPrompt As String : qualityPrompt = "～64：Poor、 65-74：Bad、" & vbCrLf _
 			& "75-84：Average、 85-94：Good" & vbCrLf & vbCrLf _
 			& "jpg_Quality (1～100) ="
 			' A cancelled or non-numeric answer gives Val 0, which, like any value outside 1 to
 			' 100, becomes the default 88.
-			Dim qualt As Long = CLng(Val(InputBox(sak6, "JPEG品質", "88")))
+			Dim qualt As Long = CLng(Val(InputBox(qualityPrompt, "JPEG品質", "88")))
 			If qualt < 1 Or qualt > 100 Then qualt = 88
-			Dim sak3 As System.Drawing.Imaging.ImageCodecInfo = GetEncoderInfo("image/jpeg")
-			Dim sak4 As System.Drawing.Imaging.Encoder = System.Drawing.Imaging.Encoder.Quality
+			Dim codecInfo As System.Drawing.Imaging.ImageCodecInfo = GetEncoderInfo("image/jpeg")
+			Dim encoderKind As System.Drawing.Imaging.Encoder = System.Drawing.Imaging.Encoder.Quality
 			Dim encoderParams As New System.Drawing.Imaging.EncoderParameters(1)
-			Dim sak5 As New System.Drawing.Imaging.EncoderParameter(sak4, qualt)
-			encoderParams.Param(0) = sak5
+			Dim encoderParam As New System.Drawing.Imaging.EncoderParameter(encoderKind, qualt)
+			encoderParams.Param(0) = encoderParam
 			If IntSett(5) = 1 Then
-				bmpw.Save(argPath, sak3, encoderParams)
+				bmpw.Save(argPath, codecInfo, encoderParams)
 			Else
-				Pict2.Image.Save(argPath, sak3, encoderParams)
+				Pict2.Image.Save(argPath, codecInfo, encoderParams)
 				LabMssg.Text = "(Pict2.Image→)"
 			End If
 		End If
@@ -300,7 +300,7 @@ subP3drwBmp_Error:
 	End Function
 	Private Sub ComAGoKdai_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles ComAGoKdai.Click
 		On Error Resume Next
-		Dim sak2 As String
+		Dim MsgTxt As String
 		Dim xfac, yfac As Single
 		If BmpWdt2 < 8 Then LabMssg.Text = "nop" : Exit Sub
 		' A non-numeric factor raises an error that On Error Resume Next skips. The factor stays 0
@@ -315,8 +315,8 @@ subP3drwBmp_Error:
 		If xfac = 1 And yfac = 1 Then
 			LabMssg.Text = "縦横とも1.0の場合、無処理" : Exit Sub
 		End If
-		If xfac > yfac Then sak2 = "横拡大：実行OKか？" Else sak2 = "縦拡大：実行OKか？"
-		If funMsgBox(vbCrLf & sak2, MsgBoxStyle.YesNo) = vbNo Then
+		If xfac > yfac Then MsgTxt = "横拡大：実行OKか？" Else MsgTxt = "縦拡大：実行OKか？"
+		If funMsgBox(vbCrLf & MsgTxt, MsgBoxStyle.YesNo) = vbNo Then
 			LabMssg.Text = "縦か横の拡大：中止した。" : Exit Sub
 		End If
 		Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
@@ -333,10 +333,10 @@ subP3drwBmp_Error:
 		Shape1.Width = ShapWdth
 		Call subPutBits2()
 		Call subDspP2Img()
-		sak2 = "新画像ｻｲｽﾞ=(" & BmpWdt2 & "×" & BmpHgt2 & ")"
-		Call drawP3Print("縦か横か拡大 " & sak2 _
+		MsgTxt = "新画像ｻｲｽﾞ=(" & BmpWdt2 & "×" & BmpHgt2 & ")"
+		Call drawP3Print("縦か横か拡大 " & MsgTxt _
 		, &H202020, -1, -1)
-		LabMssg.Text = LabMssg.Text & vbCrLf & sak2
+		LabMssg.Text = LabMssg.Text & vbCrLf & MsgTxt
 		ProcTimr = VB.Timer() - ProcTimr
 		Call drawP3Print("所要時間(sec)= " _
 		& VB.Format(ProcTimr, "0.0") _
@@ -348,7 +348,7 @@ subP3drwBmp_Error:
 	End Sub
 	Private Sub subGoTrans(ByRef argFacX As Single, ByRef argFacY As Single)
 		Dim lx, ly, ixt, iyt, c3 As Integer
-		Dim sak6, shift, pix2 As Single
+		Dim srcPos, shift, pix2 As Single
 		Dim minshft As Single
 		Dim naan2, naan3 As Integer
 		minshft = Val(TextWmix.Text) 'データ型に注意
@@ -366,15 +366,15 @@ subP3drwBmp_Error:
 					Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
 				End If
 				For ixt = 0 To BmpWdt2 - 1
-					' Example: factor 1.5 and ixt 5 give sak6 3.33, so the output is 0.67 of
+					' Example: factor 1.5 and ixt 5 give srcPos 3.33, so the output is 0.67 of
 					' source pixel 3 plus 0.33 of pixel 4.
-					sak6 = ixt / argFacX '小数点以下あり
-					lx = CInt(Fix(sak6)) : naan2 = lx + 1 '横2点間の近似
-					If lx < 0 Then lx = 0 '実際にはsak6 >= 0が保証されている
+					srcPos = ixt / argFacX '小数点以下あり
+					lx = CInt(Fix(srcPos)) : naan2 = lx + 1 '横2点間の近似
+					If lx < 0 Then lx = 0 '実際にはsrcPos >= 0が保証されている
 					If lx > BmpWdtw - 1 Then lx = BmpWdtw - 1
 					' At the right edge both samples are the last source pixel.
 					If naan2 > BmpWdtw - 1 Then naan2 = BmpWdtw - 1
-					shift = sak6 - lx '現画素に隣画素の混ぜる率
+					shift = srcPos - lx '現画素に隣画素の混ぜる率
 					' Fractions below minshft copy the left pixel unmixed; with minshft 1.0 no
 					' blending happens at all, since the fraction stays below 1.
 					If shift < minshft Then shift = 0
@@ -399,12 +399,12 @@ subP3drwBmp_Error:
 					Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
 				End If
 				For iyt = 0 To BmpHgt2 - 1
-					sak6 = iyt / argFacY : ly = CInt(Fix(sak6))
+					srcPos = iyt / argFacY : ly = CInt(Fix(srcPos))
 					naan3 = ly + 1 '縦2点間の近似
 					If ly < 0 Then ly = 0
 					If ly > BmpHgtw - 1 Then ly = BmpHgtw - 1
 					If naan3 > BmpHgtw - 1 Then naan3 = BmpHgtw - 1
-					shift = sak6 - ly
+					shift = srcPos - ly
 					If shift < minshft Then shift = 0
 					For c3 = 0 To 2
 						pix2 = (1.0 - shift) * BmpTbx(ScnHabaw * ly + ixt * 3 + c3) _
