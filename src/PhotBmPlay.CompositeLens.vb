@@ -81,8 +81,8 @@ ErrorHandler:
 		Dim sai As Single
 		Dim x1, y1 As Integer
 		Dim y2 As Single
-		Dim fact, gama, LngTmp1, LngTmp2, LngTmp3 As Single
-		Dim LngTmp4, LngTmp5, LngTmp6 As Integer
+		Dim fact, gama, NewBlu, NewGrn, NewRed As Single
+		Dim PixBlu, PixGrn, PixRed As Integer
 		
 		' Non-numeric text raises an error, which jumps to ErrorHandler before anything changes.
 		fact = CSng(Txtsaid.Text)
@@ -107,47 +107,47 @@ ErrorHandler:
 			For y1 = 0 To BmpHgt2 - 1
 				' Steps 3 bytes per pixel. Stopping at ScnHaba2 - 3 keeps x1 + 2 inside the row.
 				For x1 = 0 To ScnHaba2 - 3 Step 3
-					LngTmp4 = BmpTb2(y1 * ScnHaba2 + x1)
+					PixBlu = BmpTb2(y1 * ScnHaba2 + x1)
 					'画像の２バイトとびの対象ピクセル
-					LngTmp5 = BmpTb2(y1 * ScnHaba2 + x1 + 1)
-					LngTmp6 = BmpTb2(y1 * ScnHaba2 + x1 + 2)
+					PixGrn = BmpTb2(y1 * ScnHaba2 + x1 + 1)
+					PixRed = BmpTb2(y1 * ScnHaba2 + x1 + 2)
 					' A plain average of the three bytes, not weighted luminance.
-					y2 = (LngTmp4 + LngTmp5 + LngTmp6) / 3
+					y2 = (PixBlu + PixGrn + PixRed) / 3
 					'ＢＷ値
 					sai = (y2 / 255) ^ gama
 					sai = (Math.Sqrt(sai) + sai) * 0.5
 					
 					'上の２点を中間とする値でやり直し
-					LngTmp1 = LngTmp4 + (LngTmp4 - y2) * fact * sai
-					LngTmp2 = LngTmp5 + (LngTmp5 - y2) * fact * sai
-					LngTmp3 = LngTmp6 + (LngTmp6 - y2) * fact * sai
+					NewBlu = PixBlu + (PixBlu - y2) * fact * sai
+					NewGrn = PixGrn + (PixGrn - y2) * fact * sai
+					NewRed = PixRed + (PixRed - y2) * fact * sai
 					
-					LngTmp4 = Fix(LngTmp1 + 0.5)
-					LngTmp5 = Fix(LngTmp2 + 0.5)
-					LngTmp6 = Fix(LngTmp3 + 0.5)
+					PixBlu = Fix(NewBlu + 0.5)
+					PixGrn = Fix(NewGrn + 0.5)
+					PixRed = Fix(NewRed + 0.5)
 					' fact > 1, or a negative fact, can push values outside 0..255.
-					If LngTmp4 < 0 Then
-						LngTmp4 = 0
+					If PixBlu < 0 Then
+						PixBlu = 0
 					End If
-					If LngTmp5 < 0 Then
-						LngTmp5 = 0
+					If PixGrn < 0 Then
+						PixGrn = 0
 					End If
-					If LngTmp6 < 0 Then
-						LngTmp6 = 0
+					If PixRed < 0 Then
+						PixRed = 0
 					End If
-					If LngTmp4 > 255 Then
-						LngTmp4 = 255
+					If PixBlu > 255 Then
+						PixBlu = 255
 					End If
-					If LngTmp5 > 255 Then
-						LngTmp5 = 255
+					If PixGrn > 255 Then
+						PixGrn = 255
 					End If
-					If LngTmp6 > 255 Then
-						LngTmp6 = 255
+					If PixRed > 255 Then
+						PixRed = 255
 					End If
 					
-					BmpTb2((y1) * ScnHaba2 + x1) = LngTmp4
-					BmpTb2((y1) * ScnHaba2 + x1 + 1) = LngTmp5
-					BmpTb2((y1) * ScnHaba2 + x1 + 2) = LngTmp6
+					BmpTb2((y1) * ScnHaba2 + x1) = PixBlu
+					BmpTb2((y1) * ScnHaba2 + x1 + 1) = PixGrn
+					BmpTb2((y1) * ScnHaba2 + x1 + 2) = PixRed
 				Next x1
 				If y1 Mod 100 = 0 Then
 					System.Windows.Forms.Application.DoEvents()
@@ -158,41 +158,41 @@ ErrorHandler:
 		ElseIf fact < 1 Then
 			For y1 = 0 To BmpHgt2 - 1
 				For x1 = 0 To ScnHaba2 - 3 Step 3
-					LngTmp4 = BmpTb2(y1 * ScnHaba2 + x1)
+					PixBlu = BmpTb2(y1 * ScnHaba2 + x1)
 					'画像の２バイトとびの対象ピクセル
-					LngTmp5 = BmpTb2(y1 * ScnHaba2 + x1 + 1)
-					LngTmp6 = BmpTb2(y1 * ScnHaba2 + x1 + 2)
-					y2 = (LngTmp4 + LngTmp5 + LngTmp6) / 3
+					PixGrn = BmpTb2(y1 * ScnHaba2 + x1 + 1)
+					PixRed = BmpTb2(y1 * ScnHaba2 + x1 + 2)
+					y2 = (PixBlu + PixGrn + PixRed) / 3
 					'ＢＷ値
-					LngTmp1 = y2 + (LngTmp4 - y2) * fact
-					LngTmp2 = y2 + (LngTmp5 - y2) * fact
-					LngTmp3 = y2 + (LngTmp6 - y2) * fact
+					NewBlu = y2 + (PixBlu - y2) * fact
+					NewGrn = y2 + (PixGrn - y2) * fact
+					NewRed = y2 + (PixRed - y2) * fact
 					
-					LngTmp4 = Fix(LngTmp1 + 0.5)
-					LngTmp5 = Fix(LngTmp2 + 0.5)
-					LngTmp6 = Fix(LngTmp3 + 0.5)
-					If LngTmp4 < 0 Then
-						LngTmp4 = 0
+					PixBlu = Fix(NewBlu + 0.5)
+					PixGrn = Fix(NewGrn + 0.5)
+					PixRed = Fix(NewRed + 0.5)
+					If PixBlu < 0 Then
+						PixBlu = 0
 					End If
-					If LngTmp5 < 0 Then
-						LngTmp5 = 0
+					If PixGrn < 0 Then
+						PixGrn = 0
 					End If
-					If LngTmp6 < 0 Then
-						LngTmp6 = 0
+					If PixRed < 0 Then
+						PixRed = 0
 					End If
-					If LngTmp4 > 255 Then
-						LngTmp4 = 255
+					If PixBlu > 255 Then
+						PixBlu = 255
 					End If
-					If LngTmp5 > 255 Then
-						LngTmp5 = 255
+					If PixGrn > 255 Then
+						PixGrn = 255
 					End If
-					If LngTmp6 > 255 Then
-						LngTmp6 = 255
+					If PixRed > 255 Then
+						PixRed = 255
 					End If
 					
-					BmpTb2((y1) * ScnHaba2 + x1) = LngTmp4
-					BmpTb2((y1) * ScnHaba2 + x1 + 1) = LngTmp5
-					BmpTb2((y1) * ScnHaba2 + x1 + 2) = LngTmp6
+					BmpTb2((y1) * ScnHaba2 + x1) = PixBlu
+					BmpTb2((y1) * ScnHaba2 + x1 + 1) = PixGrn
+					BmpTb2((y1) * ScnHaba2 + x1 + 2) = PixRed
 				Next x1
 				If y1 Mod 100 = 0 Then
 					System.Windows.Forms.Application.DoEvents()
